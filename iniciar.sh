@@ -1,14 +1,12 @@
 #!/usr/bin/env bash
 # Arranca el programa: compila, prepara la carpeta de trabajo /c (la unidad que el programa toma de
-# CurDir()), levanta el sustituto de SQL Server sobre /c/AlturaBD/Cba (la primera vez la llena con
+# los dos primeros caracteres de CurDir()), levanta el sustituto de SQL Server sobre /c/AlturaBD/Cba (la primera vez la llena con
 # los scripts de db/) y abre el menú principal bajo Xvfb (o en el DISPLAY dado con XVFB=no).
 set -euo pipefail
 repo=$(cd "$(dirname "$0")" && pwd)
 cd "$repo"
 dotnet build stubs/SqlServer/SqlServer.vbproj -nologo -v q
 dotnet build src/AlviRel.vbproj -nologo -v q
-mkdir -p run
-ln -sfn "$repo/run" /c
 datos=/c/AlturaBD/Cba
 logos="/c/ProgramFiles/Sistemas ALTURA/Conciliación Bancaria/Logos"
 mkdir -p "$datos" /c/TrfBan /c/AlturaDocs/Imag "$logos"

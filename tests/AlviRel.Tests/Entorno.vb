@@ -12,19 +12,21 @@ Imports System.Reflection
 <SetUpFixture>
 Public Class Entorno
 
-    Public Shared Raiz As String = Path.GetFullPath(Path.Combine(TestContext.CurrentContext.TestDirectory, "..", "..", "..", "..", ".."))
-    Public Shared Trabajo As String = Path.Combine(Path.GetTempPath(), "alvirel-pruebas")
-    Public Shared CarpetaDatos As String = "/t/AlturaBD/Cba"
+    ' Se pueden cambiar con variables de ambiente para correr varias pruebas a la vez en la máquina.
+    Public Shared Raiz As String = If(Environment.GetEnvironmentVariable("ALVIREL_RAIZ"), Path.GetFullPath(Path.Combine(TestContext.CurrentContext.TestDirectory, "..", "..", "..", "..", "..")))
+    Public Shared Unidad As String = If(Environment.GetEnvironmentVariable("ALVIREL_UNIDAD"), "/t")
+    Public Shared Puerto As String = If(Environment.GetEnvironmentVariable("ALVIREL_PUERTO"), Configuration.ConfigurationManager.AppSettings("Puerto"))
+    Public Shared CarpetaDatos As String = Unidad & "/AlturaBD/Cba"
     Private Shared Servidor As Process
 
     <OneTimeSetUp>
     Public Sub Preparar()
-        If Directory.Exists(Trabajo) Then Directory.Delete(Trabajo, True)
-        Directory.CreateDirectory(Trabajo)
-        Ejecutar("ln", "-sfn " & Trabajo & " /t")
-        ' La unidad que el programa toma de CurDir() es "/t": sus carpetas quedan bajo la de trabajo.
-        ChDir("/t")
-        Environment.SetEnvironmentVariable("programfiles", "/t/ProgramFiles")
+        ' La unidad que el programa toma de CurDir() (sus dos primeros caracteres) es Unidad, una carpeta
+        ' nueva en la raíz: sus carpetas quedan bajo ella.
+        If Directory.Exists(Unidad) Then Directory.Delete(Unidad, True)
+        Directory.CreateDirectory(Unidad)
+        ChDir(Unidad)
+        Environment.SetEnvironmentVariable("programfiles", Unidad & "/ProgramFiles")
     End Sub
 
     <OneTimeTearDown>
@@ -40,7 +42,7 @@ Public Class Entorno
         Detener()
         If Directory.Exists(CarpetaDatos) Then Directory.Delete(CarpetaDatos, True)
         Directory.CreateDirectory(CarpetaDatos)
-        Dim args As String = "--data " & CarpetaDatos & " --port " & Configuration.ConfigurationManager.AppSettings("Puerto")
+        Dim args As String = "--data " & CarpetaDatos & " --port " & Puerto
         For Each strScript As String In New String() {"Cba", "Cnt", "Ope", "SEG"}
             args &= " --script " & Path.Combine(Raiz, "db", strScript & ".sql")
         Next
@@ -52,7 +54,7 @@ Public Class Entorno
         Dim limite As Date = Now.AddSeconds(30)
         Do
             Try
-                Using cli As New TcpClient("127.0.0.1", CInt(Configuration.ConfigurationManager.AppSettings("Puerto")))
+                Using cli As New TcpClient("127.0.0.1", CInt(Puerto))
                 End Using
                 Exit Do
             Catch ex As SocketException
@@ -61,6 +63,12 @@ Public Class Entorno
             End Try
         Loop
         Inicio.Cargar_Configuracion()
+        Dim strPuerto As String = "," & Configuration.ConfigurationManager.AppSettings("Puerto") & ";"
+        modSvrSql = modNomSvrSql & "," & Puerto
+        modstrcnnBDCba = modstrcnnBDCba.Replace(strPuerto, "," & Puerto & ";")
+        modstrcnnBDCnt = modstrcnnBDCnt.Replace(strPuerto, "," & Puerto & ";")
+        modstrcnnBDOpe = modstrcnnBDOpe.Replace(strPuerto, "," & Puerto & ";")
+        modstrCnnBDSEG = modstrCnnBDSEG.Replace(strPuerto, "," & Puerto & ";")
         Inicio.Leer_Parametros()
     End Sub
 
@@ -70,11 +78,6 @@ Public Class Entorno
             Servidor.WaitForExit()
         End If
         Servidor = Nothing
-    End Sub
-
-    Public Shared Sub Ejecutar(ByVal programa As String, ByVal args As String)
-        Dim p As Process = Process.Start(New ProcessStartInfo(programa, args) With {.UseShellExecute = False})
-        p.WaitForExit()
     End Sub
 
 #Region " Base de datos "

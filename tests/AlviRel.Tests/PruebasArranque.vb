@@ -21,7 +21,7 @@ Public Class PruebasArranque
         Assert.That(menu, [Is].Not.Null)
         Assert.That(menu.lblPeriodo.Text, Does.Contain(modNomMes))
         Assert.That(modMesOpe, [Is].EqualTo("03"))
-        Assert.That(modstrcnnBDCba, Does.Contain("127.0.0.1,14331"))
+        Assert.That(modstrcnnBDCba, Does.Contain("127.0.0.1," & Entorno.Puerto))
     End Sub
 
 End Class
