@@ -39,12 +39,12 @@ Partial Public Class frmCba_AltIvaAcr
         Next
         '
         If intMaxMes = 12 Then
-            ' Only a negative total is a balance in the company's favour. For example, -1500.50
-            ' saves 1500.50, while a positive total saves 0.
+            ' Iva_aPagar leaves the balance in the company's favour in decIvaFavAnt: a difference
+            ' of -1500.50 saves 1500.50, while VAT to pay (decIvaPag > 0) saves 0.
             If decIvaPag > 0 Then
                 mIvaFav = 0
             Else
-                mIvaFav = Math.Abs(decIvaPag)
+                mIvaFav = decIvaFavAnt
             End If
             '
             Try

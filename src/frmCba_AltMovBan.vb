@@ -822,6 +822,7 @@ Public Class frmCba_AltMovBan
         If grdCdx.CurrentRowIndex <> -1 Then
             davCdx.Delete(grdCdx.CurrentRowIndex)
             Finalizar_ProcesoRegistrar()
+            Exhibe_Totales()
             If davCdx.Count > 0 Then
                 grdCdx.CurrentRowIndex = davCdx.Count - 1
                 grdCdx.Select(grdCdx.CurrentRowIndex)
@@ -1144,7 +1145,7 @@ Public Class frmCba_AltMovBan
             cmdInsCdx.Parameters.Add("@aDepDoc", SqlDbType.Char, 10, "aDepDoc")
             cmdInsCdx.Parameters.Add("@aDepNomDep", SqlDbType.Char, 80, "aDepNomDep")
             cmdInsCdx.Parameters.Add("@aDepComent", SqlDbType.Char, 200, "aDepComent")
-            cmdInsCdx.Parameters.Add("@aDepMesDec", SqlDbType.Char, 1, "aDepMesDec")
+            cmdInsCdx.Parameters.Add("@aDepMesDec", SqlDbType.Char, 2, "aDepMesDec")
 
             cmdInsCdx.Connection = cnnBDCbaCdx
             dapCdx.InsertCommand = cmdInsCdx
@@ -1178,7 +1179,7 @@ Public Class frmCba_AltMovBan
             cmdUpdCdx.Parameters.Add("@aDepDoc", SqlDbType.Char, 10, "aDepDoc")
             cmdUpdCdx.Parameters.Add("@aDepNomDep", SqlDbType.Char, 80, "aDepNomDep")
             cmdUpdCdx.Parameters.Add("@aDepComent", SqlDbType.Char, 200, "aDepComent")
-            cmdUpdCdx.Parameters.Add("@aDepMesDec", SqlDbType.Char, 1, "aDepMesDec")
+            cmdUpdCdx.Parameters.Add("@aDepMesDec", SqlDbType.Char, 2, "aDepMesDec")
 
             cmdUpdCdx.Connection = cnnBDCbaCdx
             dapCdx.UpdateCommand = cmdUpdCdx

@@ -806,9 +806,9 @@ Partial Public Class frmCba_AltMovLib
         If davCdx.Count > 0 Then
 
             Try
-                datFec = davCdx.Item(grdCdx.CurrentRowIndex).Item("aFec")
+                datFec = davCdx.Item(grdCdx.CurrentRowIndex).Item("aFecL")
             Catch ex As Exception
-                datFec = davCdx.Item(grdCdx.CurrentRowIndex).Item("aFec")
+                datFec = davCdx.Item(grdCdx.CurrentRowIndex).Item("aFecL")
                 dtpFec.Value = DateSerial(modAno, datFec.Month, datFec.Day)
             End Try
 

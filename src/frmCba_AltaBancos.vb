@@ -1688,11 +1688,11 @@ Public Class frmCba_AltaBancos
 
 
     ''' <summary>
-    ''' Rebuilds the spaced key from the digits: "1102000100020003" becomes "1102 0001 0002 0003".
+    ''' Rebuilds the spaced key from the digits the caller left in strClave (peso boxes in
+    ''' Verifica_Cc, dollar boxes in Verifica_Ccx): "1102000100020003" becomes "1102 0001 0002 0003".
     ''' Lengths not listed leave strCtaContab empty.
     ''' </summary>
     Private Sub Agregar_espacios()
-        strClave = (txtCc1.Text.Trim & txtCc2.Text.Trim & txtCc3.Text.Trim & txtCc4.Text.Trim).Trim
         strCtaContab = ""
         Select Case Len(strClave)
             Case 1, 2, 4

@@ -46,7 +46,7 @@ Partial Public Class frmCba_IdeDep
             cmdInsercion.Parameters.Add("@aDepDoc", SqlDbType.Char, 10, "aDepDoc")
             cmdInsercion.Parameters.Add("@aDepNomDep", SqlDbType.Char, 80, "aDepNomDep")
             cmdInsercion.Parameters.Add("@aDepComent", SqlDbType.Char, 200, "aDepComent")
-            cmdInsercion.Parameters.Add("@aDepMesDec", SqlDbType.Char, 1, "aDepMesDec")
+            cmdInsercion.Parameters.Add("@aDepMesDec", SqlDbType.Char, 2, "aDepMesDec")
 
             cmdInsercion.Connection = cnnBDCbaCdx
             dapCdx.InsertCommand = cmdInsercion
@@ -77,7 +77,7 @@ Partial Public Class frmCba_IdeDep
             cmdActualizacion.Parameters.Add("@aDepDoc", SqlDbType.Char, 10, "aDepDoc")
             cmdActualizacion.Parameters.Add("@aDepNomDep", SqlDbType.Char, 80, "aDepNomDep")
             cmdActualizacion.Parameters.Add("@aDepComent", SqlDbType.Char, 200, "aDepComent")
-            cmdActualizacion.Parameters.Add("@aDepMesDec", SqlDbType.Char, 1, "aDepMesDec")
+            cmdActualizacion.Parameters.Add("@aDepMesDec", SqlDbType.Char, 2, "aDepMesDec")
 
             cmdActualizacion.Connection = cnnBDCbaCdx
             dapCdx.UpdateCommand = cmdActualizacion

@@ -115,7 +115,18 @@ Partial Public Class frmCba_IdeDep
                 strPol = "" : strCta = "" : strNom = "" : strErp = "ECB" : strTrf = "1"
 
                 ' Lines with neither a cheque nor a deposit, blank lines included, are not saved.
+                ' Each saved line starts unidentified, as in Transf_Banamex.
                 If Not (decDep = 0 And decChe = 0) Then
+                    decDepNoIde = decDep
+                    decDepIde = 0
+                    strDepSta = "0"
+                    strDepTabIva = "0"
+                    decIvaZf = 0
+                    decIvaInt = 0
+                    strDepDoc = ""
+                    strDepNomDep = ""
+                    strDepComent = strDes
+                    strDepMesDec = ""
                     Grabar_MovBan()
                 End If
 
@@ -215,9 +226,10 @@ Partial Public Class frmCba_IdeDep
     Private Sub Borrar_MovBan()
 
         Try
-            ' Removes only the rows the import writes (CbaBan_Trf = 1) for the operating month.
+            ' Removes only the rows the import writes (CbaBan_Trf = 1) for the operating month
+            ' and the bank being transferred.
             strBan = "DELETE CbaBan WHERE CbaBan_Mes= " &
-                PreparaStr(modMesOpe) & " AND CbaBan_Trf = " &
+                PreparaStr(modMesOpe) & " AND CbaBan_Bco = " & PreparaStr(txtBco.Text.Trim) & " AND CbaBan_Trf = " &
                 PreparaStr(1)
             dapBan.DeleteCommand = New SqlCommand(strBan, cnnBDCba)
             strDatos = strBan

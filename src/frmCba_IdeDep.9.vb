@@ -327,7 +327,7 @@ Partial Public Class frmCba_IdeDep
         Select Case modCnx
             Case 0 ' ODBC
                 ChDir(modPathBD & "\Cba")
-                strPathBDAnoPasado = strPathBd & "\" & strBDAnoPasado & "_Data.MDF"
+                strPathBDAnoPasado = modPathBD & "\Cba\" & strBDAnoPasado & "_Data.MDF"
             Case 1 ' Remoto
                 ChDir("\\" & modNomSvrSql & "\c\SierraBD\Cba")
                 strPathBDAnoPasado = "\\" & modNomSvrSql & "\c\SierraBD\Cba\" & strBDAnoPasado & "_Data.MDF"

@@ -908,10 +908,10 @@ Public Class frmCba_ManLibParConc
         If davCdx.Count > 0 Then
             Try
 
-                datFec = davCdx.Item(grdCdx.CurrentRowIndex)("aFec")
+                datFec = davCdx.Item(grdCdx.CurrentRowIndex)("aFecL")
 
             Catch exc As Exception
-                datFec = davCdx.Item(grdCdx.CurrentRowIndex)("aFec")
+                datFec = davCdx.Item(grdCdx.CurrentRowIndex)("aFecL")
                 dtpFec.Value = DateSerial(modAno, datFec.Month, datFec.Day)
             End Try
 
