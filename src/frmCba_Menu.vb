@@ -68,7 +68,7 @@ Public Class frmCba_Menu
 #Region " Reportes "
 
     Private Sub mnuRepCuentas_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuRepCuentas.Click
-        Exhibe_Reporte(1, New SqlCommand("SELECT * FROM CntCat ORDER BY CntCat_Cve", New SqlConnection(modstrcnnBDCnt)))
+        Exhibe_Reporte(1, New SqlCommand("SELECT * FROM CntCat ORDER BY CntCat_Clave", New SqlConnection(modstrcnnBDCnt)))
     End Sub
 
     Private Sub mnuRepBancos_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuRepBancos.Click
