@@ -41,9 +41,15 @@ Public Class frmCba_ConsultarBancos
     End Sub
 
     Protected Overrides Function ProcessCmdKey(ByRef msg As System.Windows.Forms.Message, ByVal keyData As System.Windows.Forms.Keys) As Boolean
-        ' El grid toma Enter para bajar de renglón antes de su KeyDown; aquí Enter elige el renglón
+        ' El grid toma Enter y Escape antes de su KeyDown: aquí Enter elige el renglón y Escape
+        ' cierra sin elegir
         If keyData = Keys.Enter And grdBco.Focused Then
             Elegir()
+            Return True
+        End If
+        If keyData = Keys.Escape Then
+            modClaveBan = ""
+            Me.Close()
             Return True
         End If
         Return MyBase.ProcessCmdKey(msg, keyData)

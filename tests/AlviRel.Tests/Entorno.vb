@@ -39,6 +39,7 @@ Public Class Entorno
     ''' globales como lo hace el arranque del programa.
     ''' </summary>
     Public Shared Sub Iniciar()
+        Respuestas.Limpiar()
         Detener()
         If Directory.Exists(CarpetaDatos) Then Directory.Delete(CarpetaDatos, True)
         Directory.CreateDirectory(CarpetaDatos)
@@ -174,6 +175,7 @@ Public Class Respuestas
     Public Shared Sub Limpiar()
         Mensajes.Clear()
         Cola.Clear()
+        Formas.Clear()
         Reloj.Start()
     End Sub
 
@@ -184,8 +186,24 @@ Public Class Respuestas
         Reloj.Start()
     End Sub
 
+    Private Shared Formas As New Dictionary(Of String, Action(Of Form))
+
+    ''' <summary>
+    ''' La próxima vez que se muestre una forma del tipo dado (un diálogo que abre la pantalla), se
+    ''' le aplica la acción (elegir un renglón, cerrarla).
+    ''' </summary>
+    Public Shared Sub CuandoSeAbra(ByVal tipo As String, ByVal accion As Action(Of Form))
+        Formas(tipo) = accion
+        Reloj.Start()
+    End Sub
+
     Private Shared Sub Reloj_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Reloj.Tick
         For Each frm As Form In New ArrayList(Application.OpenForms)
+            If Formas.ContainsKey(frm.GetType().Name) AndAlso frm.Visible AndAlso frm.Modal Then
+                Dim accion As Action(Of Form) = Formas(frm.GetType().Name)
+                Formas.Remove(frm.GetType().Name)
+                accion(frm)
+            End If
             If frm.GetType().Name = "MessageBoxForm" AndAlso frm.Visible Then
                 Mensajes.Add(CStr(frm.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(frm)))
                 frm.DialogResult = If(Cola.Count > 0, Cola.Dequeue(), DialogResult.OK)
