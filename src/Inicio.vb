@@ -50,7 +50,7 @@ Public Module Inicio
 
     ''' <summary>
     ''' Lee el registro '0001' de CbaPrm: mes de trabajo, su nombre y último día, domicilio,
-    ''' vectores, tasas de IVA, cuenta de IVA acreditable e IVA a favor.
+    ''' vectores, tasas de IVA, cuenta de IVA acreditable e IVA a favor; y el vector de años de SegAnos.
     ''' </summary>
     Public Sub Leer_Parametros()
         Dim cnnBDCba As New SqlConnection(modstrcnnBDCba)
@@ -76,6 +76,11 @@ Public Module Inicio
         End If
         darCba.Close()
         cnnBDCba.Close()
+        ' Vector de años de los sistemas (SegAnos), que el cierre anual actualiza
+        Dim cnnBDSEG As New SqlConnection(modstrCnnBDSEG)
+        cnnBDSEG.Open()
+        modVectorAnos = CStr(New SqlCommand("SELECT SegAnos_VectorAnos FROM SegAnos", cnnBDSEG).ExecuteScalar())
+        cnnBDSEG.Close()
         modNomMes = StrConv(MonthName(CInt(modMesOpe)), VbStrConv.ProperCase)
         modDia = CStr(Date.DaysInMonth(CInt(modAno), CInt(modMesOpe)))
     End Sub

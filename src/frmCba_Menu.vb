@@ -59,6 +59,8 @@ Public Class frmCba_Menu
 
     Private Sub mnuManCieAnu_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuManCieAnu.Click
         Abre(New frmCba_ManCieAnu)
+        ' Tras un cierre anual realizado (mCieAnu = 1) se cierra la aplicación, como avisa el proceso
+        If mCieAnu = 1 Then Me.Close()
     End Sub
 
     Private Sub mnuSalir_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuSalir.Click
