@@ -1035,12 +1035,14 @@ Public Class frmCba_AltMovBan
         Else
             Try
                 ' Modificación
+                davCdx(grdCdx.CurrentRowIndex).BeginEdit()
                 davCdx(grdCdx.CurrentRowIndex)("aMes") = modMesOpe
                 davCdx(grdCdx.CurrentRowIndex)("aFec") = dtpFec.Value
                 davCdx(grdCdx.CurrentRowIndex)("aDes") = strDes
                 davCdx(grdCdx.CurrentRowIndex)("aRef") = strRef
                 davCdx(grdCdx.CurrentRowIndex)("aDep") = decDep
                 davCdx(grdCdx.CurrentRowIndex)("aChe") = decChe
+                davCdx(grdCdx.CurrentRowIndex).EndEdit()
 
 
             Catch errcnv As Exception

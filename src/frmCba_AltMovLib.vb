@@ -979,6 +979,7 @@ Partial Public Class frmCba_AltMovLib
             End Try
         Else
             Try
+                davCdx.Item(grdCdx.CurrentRowIndex).BeginEdit()
                 davCdx.Item(grdCdx.CurrentRowIndex).Item("aFecL") = dtpFec.Value
                 davCdx.Item(grdCdx.CurrentRowIndex).Item("aDesL") = strDesL
                 davCdx.Item(grdCdx.CurrentRowIndex).Item("aRefL") = strRefL
@@ -987,6 +988,7 @@ Partial Public Class frmCba_AltMovLib
                 ' An edited row is marked as a manual "CBA" entry again.
                 davCdx.Item(grdCdx.CurrentRowIndex).Item("aErpL") = "CBA"
                 davCdx.Item(grdCdx.CurrentRowIndex).Item("aTrfL") = "0"
+                davCdx.Item(grdCdx.CurrentRowIndex).EndEdit()
             Catch ex As Exception
                 MessageBox.Show(ex.Message.ToString)
             End Try

@@ -1128,6 +1128,7 @@ Public Class frmCba_ManLibParConc
 
         Else
             Try
+                davCdx.Item(grdCdx.CurrentRowIndex).BeginEdit()
                 davCdx.Item(grdCdx.CurrentRowIndex)("aFecL") = dtpFec.Value
                 davCdx.Item(grdCdx.CurrentRowIndex)("aDesL") = strDesL
                 davCdx.Item(grdCdx.CurrentRowIndex)("aRefL") = strRefL
@@ -1136,6 +1137,7 @@ Public Class frmCba_ManLibParConc
                 ' An edited row is marked as typed on this screen: "CBA" and not transferred.
                 davCdx.Item(grdCdx.CurrentRowIndex)("aErpL") = "CBA"
                 davCdx.Item(grdCdx.CurrentRowIndex)("aTrfL") = "0"
+                davCdx.Item(grdCdx.CurrentRowIndex).EndEdit()
             Catch exc As Exception
                 MessageBox.Show(exc.Message.ToString)
             End Try
