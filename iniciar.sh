@@ -22,6 +22,11 @@ def png(path, w=96, h=32):
 for n in ("Sierra1.png", "Sierra1x.png", "Sierra4.jpg", "Sierra6.jpg"): png("/c/AlturaDocs/Imag/" + n)
 for n in set(re.findall(r"'([^'\\/]+\.jpg)'", open(sys.argv[2], encoding="utf-8").read(), re.I)): png(os.path.join(sys.argv[1], n))
 PY
+# Image.FromFile recibe la ruta con diagonales invertidas tal cual (MONO_IOMAP no la traduce): un
+# enlace con ese nombre lleva a cada logotipo.
+for f in "$logos"/*.jpg; do
+  ln -sfn "$f" "/c/ProgramFiles\\Sistemas ALTURA\\Conciliación Bancaria\\Logos\\$(basename "$f")"
+done
 scripts=()
 if [ ! -e "$datos/BDCba_000999_2008_Data.MDF" ]; then
   for s in Cba Cnt Ope SEG; do scripts+=(--script "$repo/db/$s.sql"); done
