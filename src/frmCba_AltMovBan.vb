@@ -820,7 +820,11 @@ Public Class frmCba_AltMovBan
     ''' </summary>
     Private Sub btnBorrar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBorrar.Click
         If grdCdx.CurrentRowIndex <> -1 Then
-            davCdx.Delete(grdCdx.CurrentRowIndex)
+            Dim intRen As Integer = grdCdx.CurrentRowIndex
+            ' Mono's DataGrid keeps a deleted last row as its current row and fails on the next
+            ' move, so the current row steps back first.
+            If intRen > 0 AndAlso intRen = davCdx.Count - 1 Then grdCdx.CurrentRowIndex = intRen - 1
+            davCdx.Delete(intRen)
             Finalizar_ProcesoRegistrar()
             Exhibe_Totales()
             If davCdx.Count > 0 Then

@@ -767,7 +767,11 @@ Partial Public Class frmCba_AltMovLib
 
             ' This only marks the row Deleted. CbaLib loses it when Grabar runs the DeleteCommand.
             ' Deleted rows drop out of the DataView at once, so the totals exclude them.
-            davCdx.Delete(grdCdx.CurrentRowIndex)
+            Dim intRen As Integer = grdCdx.CurrentRowIndex
+            ' Mono's DataGrid keeps a deleted last row as its current row and fails on the next
+            ' move, so the current row steps back first.
+            If intRen > 0 AndAlso intRen = davCdx.Count - 1 Then grdCdx.CurrentRowIndex = intRen - 1
+            davCdx.Delete(intRen)
             '---
             Finalizar_ProcesoRegistrar()
             '---

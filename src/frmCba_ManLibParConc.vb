@@ -859,7 +859,11 @@ Public Class frmCba_ManLibParConc
             Registra_seguridad()
             ' Deleting through the view only marks the DataRow as Deleted. The database row is
             ' removed when Grabar sends dapCdx.Update with the DeleteCommand.
-            davCdx.Delete(grdCdx.CurrentRowIndex)
+            Dim intRen As Integer = grdCdx.CurrentRowIndex
+            ' Mono's DataGrid keeps a deleted last row as its current row and fails on the next
+            ' move, so the current row steps back first.
+            If intRen > 0 AndAlso intRen = davCdx.Count - 1 Then grdCdx.CurrentRowIndex = intRen - 1
+            davCdx.Delete(intRen)
             Finalizar_ProcesoRegistrar()
             Exhibe_Totales()
             If davCdx.Count > 0 Then

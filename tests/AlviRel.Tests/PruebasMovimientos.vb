@@ -40,6 +40,19 @@ Public Class PruebasMovimientos
     End Sub
 
     <Test>
+    Public Sub Borrar_ElUltimoRenglonEnLasTresPantallas()
+        Entorno.Iniciar()
+        For Each abrir As Func(Of Form) In Pantallas("1")
+            Dim frm As Form = abrir()
+            Dim intCuenta As Integer = Vista(frm).Count
+            Elegir(frm, intCuenta - 1)
+            Entorno.Llamar(frm, "btnBorrar_Click", Entorno.Campo(frm, "btnBorrar"), EventArgs.Empty)
+            Assert.That(Vista(frm).Count, [Is].EqualTo(intCuenta - 1), frm.Name)
+            frm.Close()
+        Next
+    End Sub
+
+    <Test>
     Public Sub Bancos_EligeLaCuentaEnLaConsultaEImprime()
         Entorno.Iniciar()
         Dim frm As frmCba_AltMovBan = Entorno.Abrir(Of frmCba_AltMovBan)()
