@@ -20,6 +20,8 @@ Partial Public Class frmCba_AltIvaAcr
         ' Proceso_cancelar clears the fields, locks them and loads the grid, so the form opens
         ' with no entry selected and bolNuevoCdx set to True.
         Proceso_cancelar()
+        ' Mono's DataGrid moves its current row only once it has a window; these two are hidden.
+        Dim h As IntPtr = grdBco.Handle : h = grdBan.Handle
         Exhibe_Bancos()
         Leer_MaxMes()
         Conexion_a_Contabilidad()

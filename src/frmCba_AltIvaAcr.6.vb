@@ -335,9 +335,9 @@ Partial Public Class frmCba_AltIvaAcr
                 davBan = New DataView()
                 davBan = dasBan.Tables("tabBan").DefaultView
                 grdBan.DataSource = davBan
-                ' Row 0 is selected only when the grid has a current row, that is, when the query
-                ' returned data.
-                If grdBan.CurrentRowIndex <> -1 Then
+                ' Row 0 is selected only when the query returned data (Mono's grid keeps row 0
+                ' current even with no rows).
+                If davBan.Count > 0 Then
                     grdBan.Select(0)
                 End If
             End If

@@ -626,6 +626,8 @@ Public Class frmCba_RepConcBanc
                      " AND aTip > " & PreparaStr(2)
             dapCdx.SelectCommand = New SqlClient.SqlCommand(strCdx, cnnBDCbaCdx)
             dapCdx.SelectCommand.Parameters.AddWithValue("@Bco", ValorPrm(txtBco.Text.Trim))
+            ' Unbound while filling: Mono's read-only grid breaks when its empty table gets rows.
+            grdCdx.DataSource = Nothing
             dapCdx.Fill(dasCdx, "tabCdx")
             davCdx = New DataView
             ' davCdx must be the table's DefaultView, the view bound to grdCdx, so a RowFilter or

@@ -667,6 +667,8 @@ Partial Public Class frmCba_RepMovConc
             dapCdx.SelectCommand = New SqlClient.SqlCommand(strCdx, cnnBDCbaCdx)
             dapCdx.SelectCommand.Parameters.AddWithValue("@Bco", ValorParametro(txtBco.Text))
             dapCdx.SelectCommand.Parameters.AddWithValue("@Tip", ValorParametro(strTipX))
+            ' Unbound while filling: Mono's read-only grid breaks when its empty table gets rows.
+            grdCdx.DataSource = Nothing
             dapCdx.Fill(dasCdx, "tabCdx")
             davCdx = New DataView
             davCdx = dasCdx.Tables("tabCdx").DefaultView
