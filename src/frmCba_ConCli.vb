@@ -184,10 +184,13 @@ Public Class frmCba_ConCli
     Private Sub Procesa_grid()
         Ejecuta_Proceso()
 
+        ' Mono's DataGrid keeps no rows for a view that was empty until it is bound again.
+        grdCli.DataSource = Nothing
         grdCli.DataSource = davCli
         lblReg.Text = davCli.Count.ToString
 
-        If grdCli.CurrentRowIndex <> -1 Then
+        ' Mono's grid keeps row 0 current even when the filter leaves no rows.
+        If davCli.Count > 0 Then
             grdCli.Select(grdCli.CurrentRowIndex)
         End If
     End Sub

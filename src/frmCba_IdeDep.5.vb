@@ -47,6 +47,8 @@ Partial Public Class frmCba_IdeDep
         Else
             cmsConCli.Enabled = False
         End If
+        ' Mono gives a TextBox its own edit menu, which would show instead of cmsConCli.
+        txtNomDep.ContextMenu = Nothing
         ' Assigning modBco raises TextChanged, which loads the bank right away.
         If modBan = "1" Then
             txtBco.Text = modBco

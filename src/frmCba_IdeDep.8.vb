@@ -348,6 +348,8 @@ Partial Public Class frmCba_IdeDep
             cnnBDCba.Open()
 
             Cargar_Depositos()
+            ' Mono's DataGrid takes no current row before its handle exists, and this grid is hidden.
+            Dim h As IntPtr = grdCdx2.Handle
 
             ' Resets every deposit with a positive amount, in all months, to unidentified: the
             ' whole amount goes to CbaBan_DepNoIde and the identification fields are cleared. With
@@ -555,10 +557,13 @@ Partial Public Class frmCba_IdeDep
 
         Ejecuta_Proceso()
 
+        ' Mono's DataGrid keeps no rows for a view that was empty until it is bound again.
+        grdCdx.DataSource = Nothing
         grdCdx.DataSource = davCdx
         Exhibe_Totales()
         lblReg.Text = davCdx.Count.ToString()
-        If grdCdx.CurrentRowIndex <> -1 Then
+        ' Mono's grid keeps row 0 current even when the filter leaves no rows.
+        If davCdx.Count > 0 Then
             grdCdx.Select(0)
         End If
 
