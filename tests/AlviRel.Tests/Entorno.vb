@@ -41,6 +41,8 @@ Public Class Entorno
     Public Shared Sub Iniciar()
         Respuestas.Limpiar()
         Detener()
+        ' El cierre anual y el IVA a favor dejan el directorio de trabajo en la carpeta de datos.
+        ChDir(Unidad)
         If Directory.Exists(CarpetaDatos) Then Directory.Delete(CarpetaDatos, True)
         Directory.CreateDirectory(CarpetaDatos)
         Dim args As String = "--data " & CarpetaDatos & " --port " & Puerto
@@ -149,6 +151,24 @@ Public Class Entorno
         Else
             Llamar(frm, manejador, ctl, New KeyEventArgs(tecla))
         End If
+    End Sub
+
+    ''' <summary>Hace la acción y devuelve el reporte que muestra el visor que ésta abre (y lo cierra).</summary>
+    Public Shared Function Visor(ByVal accion As Action) As CrystalDecisions.CrystalReports.Engine.ReportDocument
+        Dim rep As CrystalDecisions.CrystalReports.Engine.ReportDocument = Nothing
+        Respuestas.CuandoSeAbra("frmCba_ImpReportes", Sub(f)
+                                                         rep = CType(CType(f, frmCba_ImpReportes).CrystalReportViewer1.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument)
+                                                         f.Close()
+                                                     End Sub)
+        accion()
+        Return rep
+    End Function
+
+    ''' <summary>Escribe el estado de cuenta &lt;banco&gt;&lt;mes&gt;&lt;año&gt;.csv en la carpeta TrfBan de la unidad.</summary>
+    Public Shared Sub EstadoDeCuenta(ByVal strArch As String, ByVal ParamArray lineas() As String)
+        Dim strDir As String = Path.Combine(Unidad, "TrfBan")
+        Directory.CreateDirectory(strDir)
+        File.WriteAllText(Path.Combine(strDir, strArch & ".csv"), String.Join(vbCrLf, lineas) & vbCrLf)
     End Sub
 
     Public Shared Function Abrir(Of T As {Form, New})() As T

@@ -223,12 +223,7 @@ Public Class PruebasBancos
     Public Sub Saldos_ImprimirPasaElReporte4AImpReportes()
         Entorno.Iniciar()
         Dim frm As frmCba_Saldos = Saldos("2")
-        Dim rep As ReportDocument = Nothing
-        Respuestas.CuandoSeAbra("frmCba_ImpReportes", Sub(f)
-                                                            rep = CType(CType(f, frmCba_ImpReportes).CrystalReportViewer1.ReportSource, ReportDocument)
-                                                            f.Close()
-                                                        End Sub)
-        Entorno.Boton(frm, "tbaPrincipal", 6)
+        Dim rep As ReportDocument = Entorno.Visor(Sub() Entorno.Boton(frm, "tbaPrincipal", 6))
         Assert.That(rep, [Is].InstanceOf(GetType(cyrSaldos)))
         Assert.That(rep.DataSource.Rows.Count, [Is].EqualTo(12))
         Assert.That(rep.ParameterValues("NumBco"), [Is].EqualTo("Banco: 002 BANCOMER DOLARES,  Cuenta: 0987654321 Cta Dólares"))

@@ -5,12 +5,6 @@
 <TestFixture>
 Public Class PruebasCierre
 
-    <TearDown>
-    Public Sub Terminar()
-        ' El cierre deja el directorio de trabajo en la carpeta de datos, que la siguiente prueba borra
-        ChDir(Entorno.Unidad)
-    End Sub
-
     ''' <summary>Abre el cierre anual, oprime Iniciar (botón 3) y confirma.</summary>
     Private Sub Cerrar_Anio()
         Dim frm As frmCba_ManCieAnu = Entorno.Abrir(Of frmCba_ManCieAnu)()

@@ -93,7 +93,7 @@ Public Class PruebasDepositos
     <Test>
     Public Sub TransferirBanamex_ReemplazaLosMovimientosImportadosDelMes()
         Entorno.Iniciar()
-        EstadoDeCuenta("001032008", "ESTADO DE CUENTA,,,,", "Saldo Inicial:,,""227,350.00""",
+        Entorno.EstadoDeCuenta("001032008", "ESTADO DE CUENTA,,,,", "Saldo Inicial:,,""227,350.00""",
                        "1,3032008,DEPOSITO EN EFECTIVO,0,""35,000.00""",
                        "2,11032008,0000001004CHEQUE PAGADO,""15,000.00"",0",
                        "3,25032008,0000000000DEPOSITO CLIENTE NUEVO,0,""2,320.00""",
@@ -118,7 +118,7 @@ Public Class PruebasDepositos
     <Test>
     Public Sub TransferirBancomer_EnPantallaNuevaGrabaSinIdentificarYSoloBorraSuBanco()
         Entorno.Iniciar()
-        EstadoDeCuenta("002032008", "Día,Concepto / Referencia,Cargo,Abono,Saldo",
+        Entorno.EstadoDeCuenta("002032008", "Día,Concepto / Referencia,Cargo,Abono,Saldo",
                        "28/03/2008,DEPOSITO EN EFECTIVO,,""2,500.00"",""16,460.00""",
                        "18/03/2008,CH-0002002 PAGO PROVEEDOR,700.00,,""13,960.00""",
                        "05/03/2008,DEPOSITO EN EFECTIVO,,""1,160.00"",""14,660.00""")
@@ -156,7 +156,7 @@ Public Class PruebasDepositos
     <Test>
     Public Sub TransferirConUnaLineaDeOtroMes_SeDetieneEnElla()
         Entorno.Iniciar()
-        EstadoDeCuenta("003032008", "1,5032008,DEPOSITO EN EFECTIVO,0,""1,000.00""",
+        Entorno.EstadoDeCuenta("003032008", "1,5032008,DEPOSITO EN EFECTIVO,0,""1,000.00""",
                        "2,2042008,DEPOSITO EN EFECTIVO,0,""500.00""",
                        "3,20032008,DEPOSITO EN EFECTIVO,0,""700.00""")
         Dim frm As frmCba_IdeDep = AbrirBanco("3")
@@ -204,8 +204,6 @@ Public Class PruebasDepositos
         Assert.That(Respuestas.Ultimo(), Does.Contain("BDCba_000999_2007"))
         Assert.That(CDec(Entorno.Escalar(modstrcnnBDCba, "SELECT CbaPrm_IvaFav FROM CbaPrm")), [Is].EqualTo(1234.5D))
         frm.Close()
-        ' El proceso cambia a la carpeta de datos, que la siguiente prueba borra.
-        ChDir(Entorno.Unidad)
     End Sub
 
     <Test>
@@ -251,12 +249,7 @@ Public Class PruebasDepositos
         cli.txtNombre.Text = "Zz"
         Assert.That(cli.lblReg.Text, [Is].EqualTo("0"))
         cli.txtNombre.Text = "Dist"
-        Dim rep As ReportDocument = Nothing
-        Respuestas.CuandoSeAbra("frmCba_ImpReportes", Sub(f)
-                                                          rep = Reporte(f)
-                                                          f.Close()
-                                                      End Sub)
-        Entorno.Llamar(cli, "tsImprimir_Click", cli.tsImprimir, EventArgs.Empty)
+        Dim rep As ReportDocument = Entorno.Visor(Sub() Entorno.Llamar(cli, "tsImprimir_Click", cli.tsImprimir, EventArgs.Empty))
         Assert.That(rep, [Is].InstanceOf(Of cyrClientes)())
         Assert.That(rep.DataSource.Rows.Count, [Is].EqualTo(1))
         Assert.That(rep.DataSource.Rows(0)("aCve").ToString, [Is].EqualTo("00002"))
@@ -281,25 +274,8 @@ Public Class PruebasDepositos
 
     ''' <summary>Oprime el botón de la barra y devuelve el reporte que muestra el visor, que luego se cierra.</summary>
     Private Shared Function Imprimir(ByVal frm As Form, ByVal intBoton As Integer) As ReportDocument
-        Dim rep As ReportDocument = Nothing
-        Respuestas.CuandoSeAbra("frmCba_ImpReportes", Sub(f)
-                                                          rep = Reporte(f)
-                                                          f.Close()
-                                                      End Sub)
-        Entorno.Boton(frm, "tbaPrincipal", intBoton)
-        Return rep
+        Return Entorno.Visor(Sub() Entorno.Boton(frm, "tbaPrincipal", intBoton))
     End Function
-
-    Private Shared Function Reporte(ByVal f As Form) As ReportDocument
-        Return CType(CType(Entorno.Campo(f, "CrystalReportViewer1"), CrystalReportViewer).ReportSource, ReportDocument)
-    End Function
-
-    ''' <summary>Escribe el estado de cuenta &lt;banco&gt;&lt;mes&gt;&lt;año&gt;.csv en la carpeta TrfBan de la unidad.</summary>
-    Private Shared Sub EstadoDeCuenta(ByVal strArch As String, ByVal ParamArray lineas() As String)
-        Dim strDir As String = Path.Combine(Entorno.Unidad, "TrfBan")
-        Directory.CreateDirectory(strDir)
-        File.WriteAllText(Path.Combine(strDir, strArch & ".csv"), String.Join(vbCrLf, lineas) & vbCrLf)
-    End Sub
 
 #End Region
 

@@ -77,7 +77,7 @@ Public Class PruebasMovimientos
     Public Sub Bancos_TransfiereEstadoDeCuentaBanamex()
         Entorno.Iniciar()
         Entorno.Cba("UPDATE CbaSal SET CbaSal_Ban = @p0 WHERE CbaSal_Bco = @p1", 0D, "001")
-        EstadoDeCuenta("001032008",
+        Entorno.EstadoDeCuenta("001032008",
             "Estado de cuenta,BANAMEX",
             "Fecha,Descripción,Depósitos,Retiros,Saldo",
             "Saldo anterior,""196,500.00""",
@@ -107,7 +107,7 @@ Public Class PruebasMovimientos
         Entorno.Iniciar()
         Entorno.Cba("UPDATE CbaSal SET CbaSal_Ban = @p0 WHERE CbaSal_Bco = @p1", 0D, "002")
         ' Del más reciente al más antiguo; el saldo del primer renglón es el final, el de SALDO ANTERIOR el inicial.
-        EstadoDeCuenta("002032008",
+        Entorno.EstadoDeCuenta("002032008",
             "Día,Concepto,Cargo,Abono,Saldo",
             "25/03/2008,PAGO CH-0002003,300.00,0.00,""13,660.00""",
             "18/03/2008,PAGO CH-0002002,700.00,0.00,""13,960.00""",
@@ -138,7 +138,7 @@ Public Class PruebasMovimientos
         Assert.That(frm.ErrorProv.GetError(frm.txtArch), Does.Contain("no existe"))
         Assert.That(Respuestas.Mensajes, [Is].Empty)
 
-        EstadoDeCuenta("001032008",
+        Entorno.EstadoDeCuenta("001032008",
             "Saldo anterior,""196,500.00""",
             "03/03/2008,DEPOSITO EN EFECTIVO,""35,000.00"",,""231,500.00""",
             "02/04/2008,DEPOSITO DE ABRIL,""9,000.00"",,""240,500.00""")
@@ -368,21 +368,8 @@ Public Class PruebasMovimientos
     ''' <summary>Oprime Imprimir y devuelve el reporte que muestra el visor, que luego se cierra.</summary>
     Private Shared Function Imprimir(ByVal frm As Form, ByVal bolUnaLinea As Boolean) As ReportDocument
         CType(Entorno.Campo(frm, "chkRep"), CheckBox).Checked = bolUnaLinea
-        Dim rep As ReportDocument = Nothing
-        Respuestas.CuandoSeAbra("frmCba_ImpReportes", Sub(f)
-                                                          rep = CType(CType(Entorno.Campo(f, "CrystalReportViewer1"), CrystalReportViewer).ReportSource, ReportDocument)
-                                                          f.Close()
-                                                      End Sub)
-        Entorno.Boton(frm, "tbaPrincipal", 6)
-        Return rep
+        Return Entorno.Visor(Sub() Entorno.Boton(frm, "tbaPrincipal", 6))
     End Function
-
-    ''' <summary>Escribe el estado de cuenta &lt;banco&gt;&lt;mes&gt;&lt;año&gt;.csv en la carpeta TrfBan de la unidad.</summary>
-    Private Shared Sub EstadoDeCuenta(ByVal strArch As String, ByVal ParamArray lineas() As String)
-        Dim strDir As String = Path.Combine(Entorno.Unidad, "TrfBan")
-        Directory.CreateDirectory(strDir)
-        File.WriteAllText(Path.Combine(strDir, strArch & ".csv"), String.Join(vbCrLf, lineas) & vbCrLf)
-    End Sub
 
     Private Shared Function Texto(ByVal frm As Form, ByVal nombre As String) As TextBox
         Return CType(Entorno.Campo(frm, nombre), TextBox)

@@ -7,17 +7,6 @@ Imports CrystalDecisions.CrystalReports.Engine
 <TestFixture>
 Public Class PruebasReportes
 
-    ''' <summary>Hace la acción y devuelve el reporte que muestra el visor que ésta abre (y lo cierra).</summary>
-    Private Shared Function Visor(ByVal accion As Action) As ReportDocument
-        Dim rep As ReportDocument = Nothing
-        Respuestas.CuandoSeAbra("frmCba_ImpReportes", Sub(f)
-                                                         rep = CType(CType(f, frmCba_ImpReportes).CrystalReportViewer1.ReportSource, ReportDocument)
-                                                         f.Close()
-                                                     End Sub)
-        accion()
-        Return rep
-    End Function
-
     Private Shared Function Renglon(ByVal dav As DataView, ByVal strCve As String) As Integer
         For i As Integer = 0 To dav.Count - 1
             If dav(i)("aCve").ToString.Trim = strCve Then Return i
@@ -45,7 +34,7 @@ Public Class PruebasReportes
         Assert.That(frm.lblSalLib.Text, [Is].EqualTo("225,800.00"))
         Assert.That(frm.lblMsg.Text, [Is].EqualTo("Conciliado"))
 
-        Dim rep As ReportDocument = Visor(Sub() Entorno.Boton(frm, "tbaPrincipal", 4))
+        Dim rep As ReportDocument = Entorno.Visor(Sub() Entorno.Boton(frm, "tbaPrincipal", 4))
         Assert.That(rep, [Is].TypeOf(Of cyrCba1)())
         Assert.That(rep.DataSource.Rows.Count, [Is].EqualTo(5))
         Assert.That(rep.ParameterValues("Mensaje"), [Is].EqualTo("== SALDO EN LIBROS CONCILIADO =="))
@@ -68,7 +57,7 @@ Public Class PruebasReportes
         frm.chkRep.Checked = True
         Assert.That(frm.lblTot.Text, [Is].EqualTo("2"))
         Assert.That(frm.lblTotDepNoAcr.Text, [Is].EqualTo("0.00"))
-        Dim rep As ReportDocument = Visor(Sub() Entorno.Boton(frm, "tbaPrincipal", 4))
+        Dim rep As ReportDocument = Entorno.Visor(Sub() Entorno.Boton(frm, "tbaPrincipal", 4))
         Assert.That(rep, [Is].TypeOf(Of cyrCba2)())
         Assert.That(rep.DataSource.Select("aTip = '4'").Length, [Is].EqualTo(2))
         Assert.That(rep.DataSource.Rows.Count, [Is].EqualTo(2))
@@ -84,7 +73,7 @@ Public Class PruebasReportes
         frm.txtBco.Text = "001"
         frm.chkRep.Checked = True
         Assert.That(frm.lblMsg.Text, [Is].EqualTo("200.00"))
-        Dim rep As ReportDocument = Visor(Sub() Entorno.Boton(frm, "tbaPrincipal", 4))
+        Dim rep As ReportDocument = Entorno.Visor(Sub() Entorno.Boton(frm, "tbaPrincipal", 4))
         Assert.That(rep, [Is].TypeOf(Of cyrCba)())
         Assert.That(rep.ParameterValues("Mensaje"), [Is].EqualTo("NOTA: Verifique el Saldo en Bancos. Hay una diferencia de   200.00"))
         frm.Close()
@@ -98,7 +87,7 @@ Public Class PruebasReportes
         Assert.That(frm.ErrorProv.GetError(frm.txtBco), [Is].EqualTo("El mes no está conciliado..."))
         Assert.That(CType(Entorno.Campo(frm, "davCdx"), DataView).Count, [Is].EqualTo(0))
         Assert.That(frm.txtBco.Enabled, [Is].True)
-        Assert.That(Visor(Sub() Entorno.Boton(frm, "tbaPrincipal", 4)), [Is].Null)
+        Assert.That(Entorno.Visor(Sub() Entorno.Boton(frm, "tbaPrincipal", 4)), [Is].Null)
         Assert.That(Respuestas.Ultimo(), [Is].EqualTo("El mes no está conciliado..."))
         frm.Close()
     End Sub
@@ -120,7 +109,7 @@ Public Class PruebasReportes
                     frm.txtBco.Text = "001"
                     strTot = frm.lblTot.Text
                     davCdx = CType(Entorno.Campo(frm, "davCdx"), DataView)
-                    rep = Visor(Sub() Entorno.Boton(frm, "tbaPrincipal", 4))
+                    rep = Entorno.Visor(Sub() Entorno.Boton(frm, "tbaPrincipal", 4))
                     frm.Close()
                 End Sub)))
             caso.Menu.PerformClick()
@@ -153,7 +142,7 @@ Public Class PruebasReportes
                 frm.btnGrabar.PerformClick()
                 dav = CType(Entorno.Campo(frm, "davCdx"), DataView)
                 decMarPag = CDec(Fila(dav, "41")("Mar"))
-                rep = Visor(Sub() Entorno.Boton(frm, "tbaPrincipal", 4))
+                rep = Entorno.Visor(Sub() Entorno.Boton(frm, "tbaPrincipal", 4))
                 frm.Close()
             End Sub)))
         Entorno.Boton(ide, "tbaPrincipal", 18)
@@ -221,7 +210,7 @@ Public Class PruebasReportes
                           New With {.Menu = menu.mnuRepTc, .Tipo = GetType(cyrTc), .Cnn = modstrcnnBDCba, .Sql = "SELECT * FROM CbaTc", .Valores = New Object() {}},
                           New With {.Menu = menu.mnuRepSeguridad, .Tipo = GetType(cyrRepSeguridad), .Cnn = modstrcnnBDCba, .Sql = "SELECT * FROM CbaSeguridad WHERE CbaSeguridad_Fec >= @p0 AND CbaSeguridad_Fec < @p1", .Valores = mar},
                           New With {.Menu = menu.mnuRepUsuarios, .Tipo = GetType(cyrRepUsuarios), .Cnn = modstrcnnBDCba, .Sql = "SELECT DISTINCT CbaSeguridad_Usr FROM CbaSeguridad", .Valores = New Object() {}}}
-            Dim rep As ReportDocument = Visor(Sub() caso.Menu.PerformClick())
+            Dim rep As ReportDocument = Entorno.Visor(Sub() caso.Menu.PerformClick())
             Assert.That(rep, [Is].TypeOf(caso.Tipo))
             Assert.That(rep.DataSource.Rows.Count, [Is].EqualTo(Entorno.Consulta(caso.Cnn, caso.Sql, caso.Valores).Rows.Count).And.GreaterThan(0), caso.Tipo.Name)
             Assert.That(rep.ParameterValues("NombreEmpresa"), [Is].EqualTo(modNombreEmpresa))
