@@ -178,6 +178,21 @@ Public Class Entorno
         Return frm
     End Function
 
+    ''' <summary>Abre la pantalla y teclea la clave del banco seguida de Enter, como el usuario.</summary>
+    Public Shared Function AbrirBanco(Of T As {Form, New})(ByVal strBco As String) As T
+        Dim frm As T = Abrir(Of T)()
+        CType(Campo(frm, "txtBco"), TextBox).Text = strBco
+        Tecla(frm, "txtBco_KeyDown", "txtBco", Keys.Enter)
+        Return frm
+    End Function
+
+    ''' <summary>Hace clic en un renglón de la cuadrícula grdCdx, lo que lo lleva al editor.</summary>
+    Public Shared Sub Elegir(ByVal frm As Form, ByVal intRen As Integer)
+        Dim grd As DataGrid = CType(Campo(frm, "grdCdx"), DataGrid)
+        grd.CurrentRowIndex = intRen
+        Llamar(frm, "grdCdx_Click", grd, EventArgs.Empty)
+    End Sub
+
 #End Region
 
 End Class

@@ -188,18 +188,11 @@ Public Class PruebasBancos
 
 #Region " frmCba_Saldos "
 
-    Private Function Saldos(ByVal strBco As String) As frmCba_Saldos
-        Dim frm As frmCba_Saldos = Entorno.Abrir(Of frmCba_Saldos)()
-        frm.txtBco.Text = strBco
-        Entorno.Tecla(frm, "txtBco_KeyDown", "txtBco", Keys.Enter)
-        Return frm
-    End Function
-
     <Test>
     Public Sub Saldos_CargarRecalculaElMesDeTrabajoYExhibeLosDoceMeses()
         Entorno.Iniciar()
         Entorno.Cba("UPDATE CbaSal SET CbaSal_Lib = 0, CbaSal_Ban = 0 WHERE CbaSal_Bco = @p0 AND CbaSal_Mes = @p1", "001", "03")
-        Dim frm As frmCba_Saldos = Saldos("1")
+        Dim frm As frmCba_Saldos = Entorno.AbrirBanco(Of frmCba_Saldos)("1")
         ' Febrero 194,000.00 / 196,500.00 más los depósitos y menos los cheques de marzo.
         Assert.That(Entorno.Cba("SELECT CbaSal_Lib, CbaSal_Ban FROM CbaSal WHERE CbaSal_Bco = @p0 AND CbaSal_Mes = @p1", "001", "03").Rows(0).ItemArray, [Is].EqualTo({225800D, 227350D}))
         Assert.That({frm.L03.Text, frm.B03.Text, frm.L02.Text, frm.T12.Text}, [Is].EqualTo({"225,800.00", "227,350.00", "194,000.00", "1.0000"}))
@@ -210,7 +203,7 @@ Public Class PruebasBancos
     <Test>
     Public Sub Saldos_GrabarGuardaLosMesesYLaAuditoria()
         Entorno.Iniciar()
-        Dim frm As frmCba_Saldos = Saldos("2")
+        Dim frm As frmCba_Saldos = Entorno.AbrirBanco(Of frmCba_Saldos)("2")
         frm.L04.Text = "1,234.50"
         frm.T04.Text = "10.5"
         Entorno.Boton(frm, "tbaPrincipal", 4)
@@ -222,7 +215,7 @@ Public Class PruebasBancos
     <Test>
     Public Sub Saldos_ImprimirPasaElReporte4AImpReportes()
         Entorno.Iniciar()
-        Dim frm As frmCba_Saldos = Saldos("2")
+        Dim frm As frmCba_Saldos = Entorno.AbrirBanco(Of frmCba_Saldos)("2")
         Dim rep As ReportDocument = Entorno.Visor(Sub() Entorno.Boton(frm, "tbaPrincipal", 6))
         Assert.That(rep, [Is].InstanceOf(GetType(cyrSaldos)))
         Assert.That(rep.DataSource.Rows.Count, [Is].EqualTo(12))
@@ -235,7 +228,7 @@ Public Class PruebasBancos
     <Test>
     Public Sub Saldos_BancoInexistenteDiceNoExiste()
         Entorno.Iniciar()
-        Dim frm As frmCba_Saldos = Saldos("9")
+        Dim frm As frmCba_Saldos = Entorno.AbrirBanco(Of frmCba_Saldos)("9")
         Assert.That(frm.ErrorProv.GetError(frm.txtBco), [Is].EqualTo("No existe el banco"))
         Assert.That(frm.txtBco.Enabled, [Is].True)
         Assert.That(frm.L01.Text, [Is].EqualTo(""))

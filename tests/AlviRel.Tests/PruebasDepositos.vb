@@ -12,12 +12,12 @@ Public Class PruebasDepositos
     <Test>
     Public Sub Identificar_GrabaStatusIvaYDepositante()
         Entorno.Iniciar()
-        Dim frm As frmCba_IdeDep = AbrirBanco("1")
+        Dim frm As frmCba_IdeDep = Entorno.AbrirBanco(Of frmCba_IdeDep)("1")
         Assert.That(frm.lblReg.Text, [Is].EqualTo("4"))
         Assert.That(frm.lblTotDepNoIde.Text, [Is].EqualTo("11,600.00"))
         Assert.That(frm.lblTotDepIde.Text, [Is].EqualTo("125,000.00"))
 
-        Elegir(frm, 3)
+        Entorno.Elegir(frm, 3)
         frm.cmbSta.SelectedIndex = 1
         frm.cmbIva.SelectedIndex = 2
         Assert.That(frm.lblIvaInt.Text, [Is].EqualTo("1,600.00"))
@@ -42,7 +42,7 @@ Public Class PruebasDepositos
     <Test>
     Public Sub Filtros_LosTotalesSiguenAlFiltro()
         Entorno.Iniciar()
-        Dim frm As frmCba_IdeDep = AbrirBanco("1")
+        Dim frm As frmCba_IdeDep = Entorno.AbrirBanco(Of frmCba_IdeDep)("1")
         frm.cmbFilMes.SelectedIndex = 3
         Assert.That(frm.lblTotDep.Text, [Is].EqualTo("46,600.00"))
         frm.cmbFilSta.SelectedIndex = 2
@@ -65,7 +65,7 @@ Public Class PruebasDepositos
     <Test>
     Public Sub Imprimir_ReporteConLosImportesPorStatus()
         Entorno.Iniciar()
-        Dim frm As frmCba_IdeDep = AbrirBanco("1")
+        Dim frm As frmCba_IdeDep = Entorno.AbrirBanco(Of frmCba_IdeDep)("1")
         Dim rep As ReportDocument = Imprimir(frm, 4)
         Assert.That(rep, [Is].InstanceOf(Of cyrIdentDep)())
         Assert.That(rep.DataSource.Rows.Count, [Is].EqualTo(4))
@@ -80,7 +80,7 @@ Public Class PruebasDepositos
     <Test>
     Public Sub ImprimirEnDolares_ConvierteConElTipoDeCambioYLuegoRestaura()
         Entorno.Iniciar()
-        Dim frm As frmCba_IdeDep = AbrirBanco("2")
+        Dim frm As frmCba_IdeDep = Entorno.AbrirBanco(Of frmCba_IdeDep)("2")
         frm.chkDlls.Checked = True
         Dim rep As ReportDocument = Imprimir(frm, 4)
         ' 2,000.00 del 10/01/2008 al 10.95 de CbaTc.
@@ -98,7 +98,7 @@ Public Class PruebasDepositos
                        "2,11032008,0000001004CHEQUE PAGADO,""15,000.00"",0",
                        "3,25032008,0000000000DEPOSITO CLIENTE NUEVO,0,""2,320.00""",
                        "Saldo Final:,,""249,670.00""")
-        Dim frm As frmCba_IdeDep = AbrirBanco("1")
+        Dim frm As frmCba_IdeDep = Entorno.AbrirBanco(Of frmCba_IdeDep)("1")
         Respuestas.Encolar(DialogResult.Yes)
         Entorno.Boton(frm, "tbaPrincipal", 6)
         Assert.That(Respuestas.Ultimo(), Does.Contain("TRANSFERIDO"))
@@ -122,7 +122,7 @@ Public Class PruebasDepositos
                        "28/03/2008,DEPOSITO EN EFECTIVO,,""2,500.00"",""16,460.00""",
                        "18/03/2008,CH-0002002 PAGO PROVEEDOR,700.00,,""13,960.00""",
                        "05/03/2008,DEPOSITO EN EFECTIVO,,""1,160.00"",""14,660.00""")
-        Dim frm As frmCba_IdeDep = AbrirBanco("2")
+        Dim frm As frmCba_IdeDep = Entorno.AbrirBanco(Of frmCba_IdeDep)("2")
         Respuestas.Encolar(DialogResult.Yes)
         Entorno.Boton(frm, "tbaPrincipal", 6)
 
@@ -141,12 +141,12 @@ Public Class PruebasDepositos
     <Test>
     Public Sub MesAuditado_NoDejaEditarNiDeclararEnEl()
         Entorno.Iniciar()
-        Dim frm As frmCba_IdeDep = AbrirBanco("1")
-        Elegir(frm, 0)
+        Dim frm As frmCba_IdeDep = Entorno.AbrirBanco(Of frmCba_IdeDep)("1")
+        Entorno.Elegir(frm, 0)
         Assert.That(Respuestas.Ultimo(), [Is].EqualTo("Mes Auditado"))
         Assert.That(frm.cmbSta.Enabled, [Is].False)
 
-        Elegir(frm, 3)
+        Entorno.Elegir(frm, 3)
         frm.cmbMes.SelectedIndex = 1
         Assert.That(Respuestas.Mensajes.Count, [Is].EqualTo(2))
         Assert.That(frm.cmbMes.SelectedIndex, [Is].EqualTo(0))
@@ -159,7 +159,7 @@ Public Class PruebasDepositos
         Entorno.EstadoDeCuenta("003032008", "1,5032008,DEPOSITO EN EFECTIVO,0,""1,000.00""",
                        "2,2042008,DEPOSITO EN EFECTIVO,0,""500.00""",
                        "3,20032008,DEPOSITO EN EFECTIVO,0,""700.00""")
-        Dim frm As frmCba_IdeDep = AbrirBanco("3")
+        Dim frm As frmCba_IdeDep = Entorno.AbrirBanco(Of frmCba_IdeDep)("3")
         Respuestas.Encolar(DialogResult.Yes)
         Entorno.Boton(frm, "tbaPrincipal", 6)
         Assert.That(Respuestas.Mensajes.Any(Function(m) m.Contains("Debe cambiarse de período")), [Is].True)
@@ -172,7 +172,7 @@ Public Class PruebasDepositos
     <Test>
     Public Sub BancoInexistente_LoMarcaYNoCargaNada()
         Entorno.Iniciar()
-        Dim frm As frmCba_IdeDep = AbrirBanco("9")
+        Dim frm As frmCba_IdeDep = Entorno.AbrirBanco(Of frmCba_IdeDep)("9")
         Assert.That(frm.ErrorProv.GetError(frm.txtBco), [Is].EqualTo("No existe el banco"))
         Assert.That(frm.txtBco.Enabled, [Is].True)
         Assert.That(frm.lblReg.Text, [Is].EqualTo(""))
@@ -226,8 +226,8 @@ Public Class PruebasDepositos
     <Test>
     Public Sub ConsultarClientes_FiltraYLlenaElDepositante()
         Entorno.Iniciar()
-        Dim frm As frmCba_IdeDep = AbrirBanco("1")
-        Elegir(frm, 3)
+        Dim frm As frmCba_IdeDep = Entorno.AbrirBanco(Of frmCba_IdeDep)("1")
+        Entorno.Elegir(frm, 3)
         Respuestas.CuandoSeAbra("frmCba_ConCli", Sub(f)
                                                      Dim cli As frmCba_ConCli = CType(f, frmCba_ConCli)
                                                      cli.txtNombre.Text = "Imp"
@@ -257,20 +257,6 @@ Public Class PruebasDepositos
     End Sub
 
 #Region " Ayudas "
-
-    ''' <summary>Abre la pantalla y escribe la clave del banco con Enter, como el usuario.</summary>
-    Private Shared Function AbrirBanco(ByVal strBco As String) As frmCba_IdeDep
-        Dim frm As frmCba_IdeDep = Entorno.Abrir(Of frmCba_IdeDep)()
-        frm.txtBco.Text = strBco
-        Entorno.Tecla(frm, "txtBco_KeyDown", "txtBco", Keys.Enter)
-        Return frm
-    End Function
-
-    ''' <summary>Hace clic en un renglón de la cuadrícula de depósitos.</summary>
-    Private Shared Sub Elegir(ByVal frm As frmCba_IdeDep, ByVal intRen As Integer)
-        frm.grdCdx.CurrentRowIndex = intRen
-        Entorno.Llamar(frm, "grdCdx_Click", frm.grdCdx, EventArgs.Empty)
-    End Sub
 
     ''' <summary>Oprime el botón de la barra y devuelve el reporte que muestra el visor, que luego se cierra.</summary>
     Private Shared Function Imprimir(ByVal frm As Form, ByVal intBoton As Integer) As ReportDocument

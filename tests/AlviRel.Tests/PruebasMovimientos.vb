@@ -15,16 +15,16 @@ Public Class PruebasMovimientos
     <Test>
     Public Sub Bancos_CapturaCorrigeBorraYGraba()
         Entorno.Iniciar()
-        Dim frm As frmCba_AltMovBan = AbrirBanco(Of frmCba_AltMovBan)("1")
+        Dim frm As frmCba_AltMovBan = Entorno.AbrirBanco(Of frmCba_AltMovBan)("1")
         Assert.That(frm.lblNomBco.Text, [Is].EqualTo("BANAMEX"))
         Assert.That(frm.lblSalIni.Text, [Is].EqualTo("196,500.00"))
         Assert.That(Vista(frm).Count, [Is].EqualTo(4))
 
         Capturar(frm, "", "1,000.00", "", "DEPOSITO PRUEBA")
         ' La comisión capturada a mano recibe referencia: el renglón cambia de lugar en la vista ordenada.
-        Elegir(frm, Renglon(frm, "aDes", "COMISION E IVA"))
+        Entorno.Elegir(frm, Renglon(frm, "aDes", "COMISION E IVA"))
         Capturar(frm, "COM", "", "800", "COMISION E IVA")
-        Elegir(frm, Renglon(frm, "aDes", "DEPOSITO PRUEBA"))
+        Entorno.Elegir(frm, Renglon(frm, "aDes", "DEPOSITO PRUEBA"))
         Entorno.Llamar(frm, "btnBorrar_Click", frm.btnBorrar, EventArgs.Empty)
         Assert.That(frm.lblSalFin.Text, [Is].EqualTo("227,300.00"))
         Entorno.Boton(frm, "tbaPrincipal", 4)
@@ -45,7 +45,7 @@ Public Class PruebasMovimientos
         For Each abrir As Func(Of Form) In Pantallas("1")
             Dim frm As Form = abrir()
             Dim intCuenta As Integer = Vista(frm).Count
-            Elegir(frm, intCuenta - 1)
+            Entorno.Elegir(frm, intCuenta - 1)
             Entorno.Llamar(frm, "btnBorrar_Click", Entorno.Campo(frm, "btnBorrar"), EventArgs.Empty)
             Assert.That(Vista(frm).Count, [Is].EqualTo(intCuenta - 1), frm.Name)
             frm.Close()
@@ -85,7 +85,7 @@ Public Class PruebasMovimientos
             "11/03/2008," & "CHEQUE PAGADO".PadRight(73) & "01004,,""15,000.00"",""216,500.00""",
             "14/03/2008,""DEPOSITO SPEI, CLIENTE"",""11,600.00"",,""228,100.00""",
             "Saldo al 31 de marzo de 2008,""228,100.00""")
-        Dim frm As frmCba_AltMovBan = AbrirBanco(Of frmCba_AltMovBan)("1")
+        Dim frm As frmCba_AltMovBan = Entorno.AbrirBanco(Of frmCba_AltMovBan)("1")
         Respuestas.Encolar(DialogResult.Yes)
         Entorno.Boton(frm, "tbaPrincipal", 8)
         Assert.That(Respuestas.Ultimo(), Does.Contain("TRANSFERIDO"))
@@ -114,7 +114,7 @@ Public Class PruebasMovimientos
             "05/03/2008,DEPOSITO EN EFECTIVO,0.00,""1,160.00"",""14,660.00""",
             "01/03/2008,SALDO ANTERIOR,0.00,0.00,""13,500.00""",
             "")
-        Dim frm As frmCba_AltMovBan = AbrirBanco(Of frmCba_AltMovBan)("2")
+        Dim frm As frmCba_AltMovBan = Entorno.AbrirBanco(Of frmCba_AltMovBan)("2")
         Respuestas.Encolar(DialogResult.Yes)
         Entorno.Boton(frm, "tbaPrincipal", 8)
         Assert.That(Respuestas.Ultimo(), Does.Contain("TRANSFERIDO"))
@@ -132,7 +132,7 @@ Public Class PruebasMovimientos
     <Test>
     Public Sub Bancos_TransferenciaSinArchivoOConRenglonDeOtroMes()
         Entorno.Iniciar()
-        Dim frm As frmCba_AltMovBan = AbrirBanco(Of frmCba_AltMovBan)("1")
+        Dim frm As frmCba_AltMovBan = Entorno.AbrirBanco(Of frmCba_AltMovBan)("1")
         frm.txtArch.Text = "001042008"
         Entorno.Boton(frm, "tbaPrincipal", 8)
         Assert.That(frm.ErrorProv.GetError(frm.txtArch), Does.Contain("no existe"))
@@ -154,8 +154,8 @@ Public Class PruebasMovimientos
     Public Sub Bancos_GrabarConservaElMesDeDeclaracionDeDosDigitos()
         Entorno.Iniciar()
         Entorno.Cba("UPDATE CbaBan SET CbaBan_DepMesDec = @p0 WHERE CbaBan_Bco = @p1 AND CbaBan_Mes = @p2 AND CbaBan_Des = @p3", "11", "001", "03", "DEPOSITO EN EFECTIVO")
-        Dim frm As frmCba_AltMovBan = AbrirBanco(Of frmCba_AltMovBan)("1")
-        Elegir(frm, Renglon(frm, "aDes", "DEPOSITO EN EFECTIVO"))
+        Dim frm As frmCba_AltMovBan = Entorno.AbrirBanco(Of frmCba_AltMovBan)("1")
+        Entorno.Elegir(frm, Renglon(frm, "aDes", "DEPOSITO EN EFECTIVO"))
         frm.txtDes.Text = "DEPOSITO EN EFECTIVO SUCURSAL"
         Entorno.Tecla(frm, "txtDes_KeyDown", "txtDes", Keys.Enter)
         Entorno.Boton(frm, "tbaPrincipal", 4)
@@ -172,12 +172,12 @@ Public Class PruebasMovimientos
         Entorno.Iniciar()
         ' Interfase a contabilidad apagada en parámetros: los saldos de libros salen de la pantalla.
         modVecCba = Left(modVecCba, 9) & "0" & Mid(modVecCba, 11)
-        Dim frm As frmCba_AltMovLib = AbrirBanco(Of frmCba_AltMovLib)("1")
+        Dim frm As frmCba_AltMovLib = Entorno.AbrirBanco(Of frmCba_AltMovLib)("1")
         Assert.That(frm.lblMsgBD.Text, Does.Contain("Inactivada"))
         Assert.That(frm.lblSalIni.Text, [Is].EqualTo("194,000.00"))
         Capturar(frm, "77", "", "2,500.00", "CHEQUE MANUAL")
         ' Se corrige fecha e importe: el renglón cambia de lugar en la vista ordenada.
-        Elegir(frm, Renglon(frm, "aDesL", "CHEQUE MANUAL"))
+        Entorno.Elegir(frm, Renglon(frm, "aDesL", "CHEQUE MANUAL"))
         frm.dtpFec.Value = New Date(2008, 3, 5)
         Capturar(frm, "77", "", "3,000.00", "CHEQUE MANUAL")
         Dim rep As ReportDocument = Imprimir(frm, False)
@@ -200,7 +200,7 @@ Public Class PruebasMovimientos
     Public Sub Libros_TransfiereDeContabilidad()
         Entorno.Iniciar()
         Entorno.Cba("UPDATE CbaSal SET CbaSal_Lib = @p0 WHERE CbaSal_Bco = @p1", 0D, "001")
-        Dim frm As frmCba_AltMovLib = AbrirBanco(Of frmCba_AltMovLib)("1")
+        Dim frm As frmCba_AltMovLib = Entorno.AbrirBanco(Of frmCba_AltMovLib)("1")
         Assert.That(frm.lblMsgBD.Text, Does.Contain("Activada"))
         Respuestas.Encolar(DialogResult.Yes)
         Entorno.Boton(frm, "tbaPrincipal", 8)
@@ -224,7 +224,7 @@ Public Class PruebasMovimientos
         Entorno.Cba("UPDATE CbaSal SET CbaSal_Lib = @p0 WHERE CbaSal_Bco = @p1", 0D, "003")
         Entorno.Consulta(modstrcnnBDCnt, "INSERT INTO CntDia (CntDia_Pol, CntDia_Tip, CntDia_Fec, CntDia_Mes, CntDia_Cta, CntDia_Des, CntDia_Deb, CntDia_Hab) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7)",
                          "I-0009", "IN", New Date(2008, 1, 20), 1, "1102 0001 0002", "Cobranza Santander", 4000D, 0D)
-        Dim frm As frmCba_AltMovLib = AbrirBanco(Of frmCba_AltMovLib)("3")
+        Dim frm As frmCba_AltMovLib = Entorno.AbrirBanco(Of frmCba_AltMovLib)("3")
         Respuestas.Encolar(DialogResult.Yes)
         Entorno.Boton(frm, "tbaPrincipal", 8)
         Assert.That(Vista(frm).Count, [Is].EqualTo(1))
@@ -240,14 +240,14 @@ Public Class PruebasMovimientos
     <Test>
     Public Sub Partidas_AltaCorreccionBajaImprimeYGraba()
         Entorno.Iniciar()
-        Dim frm As frmCba_ManLibParConc = AbrirBanco(Of frmCba_ManLibParConc)("1")
+        Dim frm As frmCba_ManLibParConc = Entorno.AbrirBanco(Of frmCba_ManLibParConc)("1")
         Assert.That(Vista(frm).Count, [Is].EqualTo(1))
         Capturar(frm, "88", "", "1,200.00", "Cheque 88 en transito")
         ' La partida de diciembre se corrige a marzo y pasa detrás de la nueva; luego se da de baja la nueva.
-        Elegir(frm, Renglon(frm, "aRefL", "0000000950"))
+        Entorno.Elegir(frm, Renglon(frm, "aRefL", "0000000950"))
         frm.dtpFec.Value = New Date(2008, 3, 31)
         Capturar(frm, "950", "", "2,600.00", "Cheque 950 pago a proveedor")
-        Elegir(frm, Renglon(frm, "aRefL", "0000000088"))
+        Entorno.Elegir(frm, Renglon(frm, "aRefL", "0000000088"))
         Entorno.Llamar(frm, "btnBorrar_Click", frm.btnBorrar, EventArgs.Empty)
         Dim rep As ReportDocument = Imprimir(frm, False)
         Assert.That(rep, [Is].InstanceOf(Of cyrLibrosParEnConc)())
@@ -307,12 +307,12 @@ Public Class PruebasMovimientos
                     "001", "03", New Date(2008, 3, 12), "DEPOSITO A MANO", 500D, 0D, "CBA", "0", New Date(2008, 3, 28), "0")
         Entorno.Cba("UPDATE CbaLib SET CbaLib_Fec = NULL WHERE CbaLib_RefL = @p0", "0000000950")
 
-        Dim frmLib As frmCba_AltMovLib = AbrirBanco(Of frmCba_AltMovLib)("1")
-        Elegir(frmLib, Renglon(frmLib, "aDesL", "DEPOSITO A MANO"))
+        Dim frmLib As frmCba_AltMovLib = Entorno.AbrirBanco(Of frmCba_AltMovLib)("1")
+        Entorno.Elegir(frmLib, Renglon(frmLib, "aDesL", "DEPOSITO A MANO"))
         Assert.That(frmLib.dtpFec.Value.Date, [Is].EqualTo(New Date(2008, 3, 12)))
         frmLib.Close()
-        Dim frmPar As frmCba_ManLibParConc = AbrirBanco(Of frmCba_ManLibParConc)("1")
-        Elegir(frmPar, Renglon(frmPar, "aRefL", "0000000950"))
+        Dim frmPar As frmCba_ManLibParConc = Entorno.AbrirBanco(Of frmCba_ManLibParConc)("1")
+        Entorno.Elegir(frmPar, Renglon(frmPar, "aRefL", "0000000950"))
         Assert.That(frmPar.dtpFec.Value.Date, [Is].EqualTo(New Date(2007, 12, 28)))
         frmPar.Close()
     End Sub
@@ -320,14 +320,6 @@ Public Class PruebasMovimientos
 #End Region
 
 #Region " Apoyos "
-
-    ''' <summary>Abre la pantalla y teclea la clave del banco seguida de Enter.</summary>
-    Private Shared Function AbrirBanco(Of T As {Form, New})(ByVal strBco As String) As T
-        Dim frm As T = Entorno.Abrir(Of T)()
-        Texto(frm, "txtBco").Text = strBco
-        Entorno.Tecla(frm, "txtBco_KeyDown", "txtBco", Keys.Enter)
-        Return frm
-    End Function
 
     ''' <summary>
     ''' Captura un renglón como el usuario: referencia, Enter en el depósito, el cheque con Enter si
@@ -347,15 +339,8 @@ Public Class PruebasMovimientos
 
     ''' <summary>Las tres pantallas de captura, cada una abierta con el banco dado.</summary>
     Private Shared Function Pantallas(ByVal strBco As String) As Func(Of Form)()
-        Return New Func(Of Form)() {Function() AbrirBanco(Of frmCba_AltMovBan)(strBco), Function() AbrirBanco(Of frmCba_AltMovLib)(strBco), Function() AbrirBanco(Of frmCba_ManLibParConc)(strBco)}
+        Return New Func(Of Form)() {Function() Entorno.AbrirBanco(Of frmCba_AltMovBan)(strBco), Function() Entorno.AbrirBanco(Of frmCba_AltMovLib)(strBco), Function() Entorno.AbrirBanco(Of frmCba_ManLibParConc)(strBco)}
     End Function
-
-    ''' <summary>Hace clic en un renglón de la cuadrícula, lo que lo lleva al editor.</summary>
-    Private Shared Sub Elegir(ByVal frm As Form, ByVal intRen As Integer)
-        Dim grd As DataGrid = CType(Entorno.Campo(frm, "grdCdx"), DataGrid)
-        grd.CurrentRowIndex = intRen
-        Entorno.Llamar(frm, "grdCdx_Click", grd, EventArgs.Empty)
-    End Sub
 
     Private Shared Function Renglon(ByVal frm As Form, ByVal strCol As String, ByVal strValor As String) As Integer
         Dim dav As DataView = Vista(frm)

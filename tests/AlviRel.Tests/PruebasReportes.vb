@@ -23,9 +23,7 @@ Public Class PruebasReportes
     <Test>
     Public Sub ConciliacionBancaria_CuentaConciliada_TotalesEImpresion()
         Entorno.Iniciar()
-        Dim frm As frmCba_RepConcBanc = Entorno.Abrir(Of frmCba_RepConcBanc)()
-        frm.txtBco.Text = "1"
-        Entorno.Tecla(frm, "txtBco_KeyDown", "txtBco", Keys.Enter)
+        Dim frm As frmCba_RepConcBanc = Entorno.AbrirBanco(Of frmCba_RepConcBanc)("1")
         Assert.That(frm.lblTot.Text, [Is].EqualTo("5"))
         Assert.That(frm.lblTotDepNoAcr.Text, [Is].EqualTo("18,000.00"))
         Assert.That(frm.lblTotCheEnTra.Text, [Is].EqualTo("-8,700.00"))
