@@ -163,11 +163,11 @@ Public Class frmCba_AltMovBan
             Case 4
                 ' Presionó Botón de Grabar
                 Try
-                    Proceso_Grabar()
                     strTipo = "M"
                     strActividad = "Modificación: Bancos. " & lblNomMes.Text.Trim & _
                                    ". Bco:" & txtBco.Text.Trim & " " & lblNomBco.Text.Trim & _
                                    " " & lblCtaBco.Text.Trim
+                    Proceso_Grabar()
                     Registra_seguridad()
 
                 Catch ex As Exception

@@ -182,9 +182,9 @@ Partial Public Class frmCba_AltMovLib
                 Proceso_cancelar()
             Case 4  'Grabar
                 Try
-                    Proceso_Grabar()
                     strTipo = "M"
                     strActividad = "Modificación: Libros. " + lblNomMes.Text.Trim + ". " + "Bco:" + txtBco.Text.Trim + " " + lblNomBco.Text.Trim + " " + lblCtaBco.Text.Trim
+                    Proceso_Grabar()
                     Registra_seguridad()
                 Catch ex As Exception
                 End Try

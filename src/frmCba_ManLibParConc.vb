@@ -168,11 +168,11 @@ Public Class frmCba_ManLibParConc
                 Proceso_cancelar()
             Case 4 'Grabar
                 Try
-                    Proceso_Grabar()
                     ' Audit codes on this screen follow the activity text: M modification, R
                     ' report, A add, B delete.
                     strTipo = "M"
                     strActividad = "Modificación: Partidas en Conciliación. " & lblNomMes.Text.Trim & ". Bco:" & txtBco.Text.Trim & " " & lblNomBco.Text.Trim & " " & lblCtaBco.Text.Trim
+                    Proceso_Grabar()
                     Registra_seguridad()
                 Catch exc As Exception
                 End Try

@@ -35,7 +35,7 @@ Public Class PruebasMovimientos
         Assert.That(CDec(man.Rows(0)("CbaBan_Che")), [Is].EqualTo(800D))
         Assert.That(SaldoBanco("001", "02"), [Is].EqualTo(196500D))
         Assert.That(SaldoBanco("001", "03"), [Is].EqualTo(227300D))
-        Assert.That(Entorno.Cba("SELECT * FROM CbaSeguridad WHERE CbaSeguridad_Tip = @p0 AND CbaSeguridad_Act LIKE @p1", "M", "Modificación: Bancos%").Rows.Count, [Is].EqualTo(1))
+        Assert.That(Entorno.Cba("SELECT * FROM CbaSeguridad WHERE CbaSeguridad_Tip = @p0 AND CbaSeguridad_Act LIKE @p1", "M", "Modificación: Bancos. Marzo. Bco:001 BANAMEX 1234567").Rows.Count, [Is].EqualTo(1))
         frm.Close()
     End Sub
 
@@ -193,6 +193,7 @@ Public Class PruebasMovimientos
         Assert.That(CDate(tabLib.Rows(0)("CbaLib_FecL")), [Is].EqualTo(New Date(2008, 3, 5)))
         Assert.That(SaldoLibros("001", "02"), [Is].EqualTo(194000D))
         Assert.That(SaldoLibros("001", "03"), [Is].EqualTo(222800D))
+        Assert.That(Entorno.Cba("SELECT * FROM CbaSeguridad WHERE CbaSeguridad_Tip = @p0 AND CbaSeguridad_Act LIKE @p1", "M", "Modificación: Libros. Marzo. Bco:001 BANAMEX 1234567").Rows.Count, [Is].EqualTo(1))
         frm.Close()
     End Sub
 
@@ -262,7 +263,7 @@ Public Class PruebasMovimientos
         Assert.That(CDate(par.Rows(0)("CbaLib_FecL")), [Is].EqualTo(New Date(2008, 3, 31)))
         Assert.That(Entorno.Cba("SELECT * FROM CbaSeguridad WHERE CbaSeguridad_Tip = @p0 AND CbaSeguridad_Act LIKE @p1", "A", "Alta: Partida en Conciliación. Ref:88 %").Rows.Count, [Is].EqualTo(1))
         Assert.That(Entorno.Cba("SELECT * FROM CbaSeguridad WHERE CbaSeguridad_Tip = @p0 AND CbaSeguridad_Act LIKE @p1", "B", "Baja: Partida en Conciliación. Ref:0000000088 %").Rows.Count, [Is].EqualTo(1))
-        Assert.That(Entorno.Cba("SELECT * FROM CbaSeguridad WHERE CbaSeguridad_Tip = @p0 AND CbaSeguridad_Act LIKE @p1", "M", "Modificación: Partidas en Conciliación%").Rows.Count, [Is].EqualTo(1))
+        Assert.That(Entorno.Cba("SELECT * FROM CbaSeguridad WHERE CbaSeguridad_Tip = @p0 AND CbaSeguridad_Act LIKE @p1", "M", "Modificación: Partidas en Conciliación. Marzo. Bco:001 BANAMEX 1234567").Rows.Count, [Is].EqualTo(1))
         frm.Close()
     End Sub
 
