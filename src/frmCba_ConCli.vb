@@ -182,10 +182,12 @@ Public Class frmCba_ConCli
         modNomComCli = davCli.Item(grdCli.CurrentRowIndex).Item("aNomCom").ToString.Trim
     End Sub
     Private Sub Procesa_grid()
+        ' Mono's DataGrid keeps no rows for a view that was empty until it is bound again, and a
+        ' filter that refills a bound empty view leaves its current row stuck at 0, so it is
+        ' unbound before the filter changes.
+        grdCli.DataSource = Nothing
         Ejecuta_Proceso()
 
-        ' Mono's DataGrid keeps no rows for a view that was empty until it is bound again.
-        grdCli.DataSource = Nothing
         grdCli.DataSource = davCli
         lblReg.Text = davCli.Count.ToString
 

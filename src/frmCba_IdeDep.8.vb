@@ -555,10 +555,12 @@ Partial Public Class frmCba_IdeDep
 
     Private Sub Procesa_grid()
 
+        ' Mono's DataGrid keeps no rows for a view that was empty until it is bound again, and a
+        ' filter that refills a bound empty view leaves its current row stuck at 0, so it is
+        ' unbound before the filter changes.
+        grdCdx.DataSource = Nothing
         Ejecuta_Proceso()
 
-        ' Mono's DataGrid keeps no rows for a view that was empty until it is bound again.
-        grdCdx.DataSource = Nothing
         grdCdx.DataSource = davCdx
         Exhibe_Totales()
         lblReg.Text = davCdx.Count.ToString()

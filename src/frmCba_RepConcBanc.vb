@@ -533,13 +533,15 @@ Public Class frmCba_RepConcBanc
             Case 4
                 strFiltro = "(aTip = " & PreparaStr(6) & ")"
         End Select
+        ' Unbound while filtering: Mono's grid breaks when a filter refills its empty view.
+        grdCdx.DataSource = Nothing
         davCdx.RowFilter = strFiltro
+        grdCdx.DataSource = davCdx
         ' Totals are recomputed on the filtered view. With a single-type report the other three
         ' totals show 0, and lblSalLib becomes the bank balance plus that one category. The print
         ' handler reads these labels, and only index 0 compares the result with the book balance.
         Call Exhibe_Totales()
         Call Finalizar_Grid()
-        grdCdx.DataSource = davCdx
     End Sub
 
     Private Sub Finalizar_Grid()

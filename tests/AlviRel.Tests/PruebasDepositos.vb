@@ -59,6 +59,12 @@ Public Class PruebasDepositos
         Assert.That(frm.lblReg.Text, [Is].EqualTo("0"))
         frm.txtFilNomDep.Text = ""
         Assert.That(frm.lblReg.Text, [Is].EqualTo("1"))
+        ' Tras un filtro vacío los totales suman cada renglón, no el primero repetido.
+        frm.cmbFilIva.SelectedIndex = 3
+        frm.cmbFilMesDec.SelectedIndex = 13
+        Assert.That(frm.lblReg.Text, [Is].EqualTo("4"))
+        Assert.That(frm.lblTotDepNoIde.Text, [Is].EqualTo("11,600.00"))
+        Assert.That(frm.lblTotDepIde.Text, [Is].EqualTo("125,000.00"))
         frm.Close()
     End Sub
 
@@ -230,13 +236,15 @@ Public Class PruebasDepositos
         Entorno.Elegir(frm, 3)
         Respuestas.CuandoSeAbra("frmCba_ConCli", Sub(f)
                                                      Dim cli As frmCba_ConCli = CType(f, frmCba_ConCli)
-                                                     cli.txtNombre.Text = "Imp"
-                                                     cli.grdCli.CurrentRowIndex = 0
-                                                     Entorno.Llamar(cli, "grdCli_DoubleClick", cli.grdCli, EventArgs.Empty)
+                                                     ' Un nombre que no está, Cancelar, y el cliente del renglón 4.
+                                                     cli.txtNombre.Text = "Zapateria"
+                                                     Entorno.Llamar(cli, "tsCancelar_Click", cli.tsCancelar, EventArgs.Empty)
+                                                     cli.grdCli.CurrentRowIndex = 4
+                                                     Entorno.Llamar(cli, "tsInsertar_Click", cli.tsInsertar, EventArgs.Empty)
                                                  End Sub)
         Entorno.Llamar(frm, "tmsConCli_Click", frm.tmsConCli, EventArgs.Empty)
-        Assert.That(modClaveCli, [Is].EqualTo("00003"))
-        Assert.That(frm.txtNomDep.Text, [Is].EqualTo("Importadora del Pacífico, S.A."))
+        Assert.That(modClaveCli, [Is].EqualTo("00005"))
+        Assert.That(frm.txtNomDep.Text, [Is].EqualTo("Juan Pérez López"))
         frm.Close()
     End Sub
 

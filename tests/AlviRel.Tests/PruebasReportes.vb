@@ -49,12 +49,17 @@ Public Class PruebasReportes
     <Test>
     Public Sub ConciliacionBancaria_UnTipo_ImprimeSoloEseTipo()
         Entorno.Iniciar()
+        ' Sin cargos no correspondidos: el tipo 6 deja la lista vacía antes de elegir otro.
+        Entorno.Cba("DELETE FROM CbaLib WHERE CbaLib_Tip = @p0", "6")
         Dim frm As frmCba_RepConcBanc = Entorno.Abrir(Of frmCba_RepConcBanc)()
         frm.txtBco.Text = "001"
+        frm.cmbRep.SelectedIndex = 4
+        Assert.That(frm.lblTot.Text, [Is].EqualTo("0"))
         frm.cmbRep.SelectedIndex = 2
         frm.chkRep.Checked = True
         Assert.That(frm.lblTot.Text, [Is].EqualTo("2"))
         Assert.That(frm.lblTotDepNoAcr.Text, [Is].EqualTo("0.00"))
+        Assert.That(frm.lblTotCheEnTra.Text, [Is].EqualTo("-8,700.00"))
         Dim rep As ReportDocument = Entorno.Visor(Sub() Entorno.Boton(frm, "tbaPrincipal", 4))
         Assert.That(rep, [Is].TypeOf(Of cyrCba2)())
         Assert.That(rep.DataSource.Select("aTip = '4'").Length, [Is].EqualTo(2))
