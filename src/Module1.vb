@@ -457,20 +457,21 @@ Module Module1
     Public modPathVentaRes As String = "C:\BDrive\ZBack2" 'Path de las ventas
     Public modPathVentaRes2 As String = "/BDrive/ZBack2/" 'Path de las ventas
     ''' <summary>
-    ''' Mid(CurDir(), 1, 2) keeps the first two characters of the working directory, normally the
-    ''' drive letter and colon. For example, "D:\Apps\Talno" gives "D:\AlturaDocs\Imag". A working
-    ''' directory on a network share starts with "\\", which gives "\\\AlturaDocs\Imag".
+    ''' modUnidad keeps the first two characters of the working directory, normally the drive
+    ''' letter and colon, or the root of a network share. For example, "D:\Apps\Talno" gives
+    ''' "D:\AlturaDocs\Imag", and "\\srv\share\dir" gives "\\srv\share\AlturaDocs\Imag".
     ''' </summary>
-    Public modPathImag As String = Mid(CurDir(), 1, 2) & "\AlturaDocs\Imag"
+    Private ReadOnly modUnidad As String = If(Mid(CurDir(), 1, 2) = "\\", Path.GetPathRoot(CurDir()).TrimEnd("\"c), Mid(CurDir(), 1, 2))
+    Public modPathImag As String = modUnidad & "\AlturaDocs\Imag"
     ''' <summary>
     ''' The drive part of these folders is computed once, when the module is first used. A later
     ''' change of working directory does not move modPathImag, modPathPdf, modPathLics, modPathBD or
     ''' mstrPathCnt.
     ''' </summary>
-    Public modPathPdf As String = Mid(CurDir(), 1, 2) & "\AlturaDocs\Pdf" 'Path del manual de operación del sistema
-    Public modPathLics As String = Mid(CurDir(), 1, 2) & "\AlturaLics"
-    Public modPathBD As String = Mid(CurDir(), 1, 2) & "\AlturaBD"
-    Public mstrPathCnt As String = Mid(CurDir(), 1, 2) & "\TrfCnt"
+    Public modPathPdf As String = modUnidad & "\AlturaDocs\Pdf" 'Path del manual de operación del sistema
+    Public modPathLics As String = modUnidad & "\AlturaLics"
+    Public modPathBD As String = modUnidad & "\AlturaBD"
+    Public mstrPathCnt As String = modUnidad & "\TrfCnt"
     ''' <summary>
     ''' Upper bound 12 gives thirteen slots, indices 0 to 12, in mSalLib, mSalBan and mTc alike.
     ''' Index 12 is valid, and 13 raises IndexOutOfRangeException.
