@@ -86,6 +86,7 @@ Partial Public Class frmCba_AltIvaAcr
 
             txtCve.Text = modClave
             Leer_Cdx()
+            Activar_Campos()
             btnBorrar.Visible = False : btnGrabar.Visible = True
         End If
         txt01.Focus()
@@ -207,9 +208,9 @@ Partial Public Class frmCba_AltIvaAcr
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString())
         Finally
-            cmdCdx.Dispose()
+            If cmdCdx IsNot Nothing Then cmdCdx.Dispose()
             dapCdx.Dispose()
-            darCdx.Close()
+            If darCdx IsNot Nothing Then darCdx.Close()
             cnnBDCdx.Close()
             cnnBDCdx.Dispose()
         End Try
@@ -221,36 +222,36 @@ Partial Public Class frmCba_AltIvaAcr
         Asignar_Tabla()
         Try
             If bolNuevoCdx = False Then
-                ' Each amount is converted to text in the current culture and sent in quotes, and
+                ' Each amount is converted to text in the invariant culture and sent in quotes, and
                 ' the server converts it to the column type. Because an amount is never empty, it
                 ' is never sent as NULL, so 0 is sent as '0'.
                 strCdx = "UPDATE CbaRep SET " & _
-                "CbaRep_01 = " & PreparaStr(dec01) & _
-                " ,CbaRep_02 = " & PreparaStr(dec02) & _
-                " ,CbaRep_03 = " & PreparaStr(dec03) & _
-                " ,CbaRep_04 = " & PreparaStr(dec04) & _
-                " ,CbaRep_05 = " & PreparaStr(dec05) & _
-                " ,CbaRep_06 = " & PreparaStr(dec06) & _
-                " ,CbaRep_07 = " & PreparaStr(dec07) & _
-                " ,CbaRep_08 = " & PreparaStr(dec08) & _
-                " ,CbaRep_09 = " & PreparaStr(dec09) & _
-                " ,CbaRep_10 = " & PreparaStr(dec10) & _
-                " ,CbaRep_11 = " & PreparaStr(dec11) & _
-                " ,CbaRep_12 = " & PreparaStr(dec12) & _
+                "CbaRep_01 = " & PreparaStr(dec01.ToString(InvariantCulture)) & _
+                " ,CbaRep_02 = " & PreparaStr(dec02.ToString(InvariantCulture)) & _
+                " ,CbaRep_03 = " & PreparaStr(dec03.ToString(InvariantCulture)) & _
+                " ,CbaRep_04 = " & PreparaStr(dec04.ToString(InvariantCulture)) & _
+                " ,CbaRep_05 = " & PreparaStr(dec05.ToString(InvariantCulture)) & _
+                " ,CbaRep_06 = " & PreparaStr(dec06.ToString(InvariantCulture)) & _
+                " ,CbaRep_07 = " & PreparaStr(dec07.ToString(InvariantCulture)) & _
+                " ,CbaRep_08 = " & PreparaStr(dec08.ToString(InvariantCulture)) & _
+                " ,CbaRep_09 = " & PreparaStr(dec09.ToString(InvariantCulture)) & _
+                " ,CbaRep_10 = " & PreparaStr(dec10.ToString(InvariantCulture)) & _
+                " ,CbaRep_11 = " & PreparaStr(dec11.ToString(InvariantCulture)) & _
+                " ,CbaRep_12 = " & PreparaStr(dec12.ToString(InvariantCulture)) & _
                 " WHERE CbaRep_Cve = " & PreparaStr(txtCve.Text)
                 dapCdx.UpdateCommand = New SqlClient.SqlCommand(strCdx, cnnBDCdx)
                 strDatos = strCdx
-                ' Actualiza_datos shows its own errors and does not rethrow them, so the audit
-                ' entry below is written even when the statement failed.
+                ' Actualiza_datos shows its own errors and then rethrows them, so the audit
+                ' entry below is written only when the statement succeeded.
                 Actualiza_datos()
                 strTipo = "M" : strActividad = "Modificación: Reporte de Iva a Pagar " + txtCve.Text + " " + strDes.Trim
                 Registra_seguridad()
             Else
                 ' No column list is given, so the values must follow the table's column order:
                 ' key, description, then months 01 to 12.
-                strCdx = "INSERT INTO CbaRep VALUES (" & PreparaStr(txtCve.Text) & "," & PreparaStr(strDes) & "," & PreparaStr(dec01) & "," & PreparaStr(dec02) & "," & _
-                PreparaStr(dec03) & "," & PreparaStr(dec04) & "," & PreparaStr(dec05) & "," & PreparaStr(dec06) & "," & PreparaStr(dec07) & "," & _
-                PreparaStr(dec08) & "," & PreparaStr(dec09) & "," & PreparaStr(dec10) & "," & PreparaStr(dec11) & "," & PreparaStr(dec12) & ")"
+                strCdx = "INSERT INTO CbaRep VALUES (" & PreparaStr(txtCve.Text) & "," & PreparaStr(strDes) & "," & PreparaStr(dec01.ToString(InvariantCulture)) & "," & PreparaStr(dec02.ToString(InvariantCulture)) & "," & _
+                PreparaStr(dec03.ToString(InvariantCulture)) & "," & PreparaStr(dec04.ToString(InvariantCulture)) & "," & PreparaStr(dec05.ToString(InvariantCulture)) & "," & PreparaStr(dec06.ToString(InvariantCulture)) & "," & PreparaStr(dec07.ToString(InvariantCulture)) & "," & _
+                PreparaStr(dec08.ToString(InvariantCulture)) & "," & PreparaStr(dec09.ToString(InvariantCulture)) & "," & PreparaStr(dec10.ToString(InvariantCulture)) & "," & PreparaStr(dec11.ToString(InvariantCulture)) & "," & PreparaStr(dec12.ToString(InvariantCulture)) & ")"
                 dapCdx.InsertCommand = New SqlClient.SqlCommand(strCdx, cnnBDCdx)
                 strDatos = strCdx
                 Actualiza_datos()
@@ -393,6 +394,7 @@ Partial Public Class frmCba_AltIvaAcr
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         Finally
             cmdDatos.Dispose()
             cnnBDCdx.Close()
