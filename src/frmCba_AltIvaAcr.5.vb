@@ -667,10 +667,14 @@ Partial Public Class frmCba_AltIvaAcr
                         End Try
 
                     Case "41" ' I.V.A. Pagado
-                        ' December has no intMaxMes check, unlike months 1 to 11: the amount is
-                        ' always computed and written. Example: collected 800, carried 0,
-                        ' creditable 300, refunded 0 writes 500.
-                        decIvaDif = decIvaCob - decIvaFav - decIvaAcr - decIvaDev 'I.V.A. Pagado
+                        ' December follows the same intMaxMes rule as months 1 to 11. Example:
+                        ' collected 800, carried 0, creditable 300, refunded 0 writes 500.
+                        'A partir del mes de Diciembre no se calcula.
+                        If intMes <= intMaxMes Then
+                            decIvaDif = decIvaCob - decIvaFav - decIvaAcr - decIvaDev 'I.V.A. Pagado
+                        Else
+                            decIvaDif = 0
+                        End If
                         davCdx(grdCdx.CurrentRowIndex).Item("Dic") = decIvaDif
 
                     Case "44" '' I.V.A. de Otros Pagos
