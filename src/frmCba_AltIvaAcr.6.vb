@@ -343,6 +343,8 @@ Partial Public Class frmCba_AltIvaAcr
             End If
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
+            datBan = New DataTable
+            davBan = New DataView(datBan)
         Finally
             cmdBan.Dispose()
             dapBan.Dispose()
@@ -493,7 +495,8 @@ Partial Public Class frmCba_AltIvaAcr
                 intMaxMes = 0
             End Try
         Catch Exc As Exception
-
+            intMaxMes = 0
+            MessageBox.Show(Exc.Message.ToString)
         Finally
             cmdCba.Dispose()
             cnnBDCba.Close()
