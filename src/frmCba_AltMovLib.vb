@@ -78,6 +78,7 @@ Partial Public Class frmCba_AltMovLib
     Dim strNum, strMes, strMon, strFechaG As String
     Dim decSalIniLib, decSalIniBan As Decimal
     Dim bolErrorNum As Boolean
+    Dim bolErrorCnt As Boolean
     Dim imgLogo As Image
     Dim strPF As String
     Dim intCRI As Integer
@@ -188,7 +189,7 @@ Partial Public Class frmCba_AltMovLib
                     Registra_seguridad()
                 Catch ex As Exception
                 End Try
-                Proceso_cancelar()
+                If bolGrabar Then Proceso_cancelar()
             Case 6 'Imprimir
                 Cursor.Current = Cursors.WaitCursor
                 Try
@@ -235,7 +236,7 @@ Partial Public Class frmCba_AltMovLib
                     strTrfL = "1"
                     Proceso_TransfMovimientos()
                     tbaPrincipal.Buttons(4).Enabled = False
-                    PBar1.Dispose()
+                    PBar1.Visible = False
                     Cursor.Current = Cursors.Default
                 End If
             Case 10
@@ -454,8 +455,9 @@ Partial Public Class frmCba_AltMovLib
             ErrorProv.SetError(txtChe, "")
             ErrorProv.SetError(txtRef, "")
 
-            ' decDep and decChe are the values last parsed by Asigna_DepChe when Enter was pressed
-            ' in an amount box, not the current text.
+            ' decDep and decChe are parsed here by Asigna_DepChe from the current text of the
+            ' amount boxes.
+            Asigna_DepChe()
             If decDep = 0 And decChe = 0 Then
                 Beep()
                 ErrorProv.SetError(txtDep, "El depósito o cheque, debe tener un valor mayor de cero")
@@ -575,6 +577,8 @@ Partial Public Class frmCba_AltMovLib
                         ' The logo file must be one of the .jpg names loaded into cmbBan by
                         ' Proceso_CargarLogos. If it is not, or it cannot be read, imgLogo is left
                         ' Nothing.
+                        PicLogoBanco.Image = Nothing
+                        If imgLogo IsNot Nothing Then imgLogo.Dispose()
                         imgLogo = Image.FromFile(strPF & modPathDirSie & modPathDirLog & "\" & cmbBan.SelectedItem)
                         PicLogoBanco.Image = imgLogo
                     Catch ex As Exception
@@ -627,7 +631,7 @@ Partial Public Class frmCba_AltMovLib
         Finally
             cmdBan.Dispose()
             dapBan.Dispose()
-            darBan.Close()
+            If darBan IsNot Nothing Then darBan.Close()
 
             cnnBDCba.Close()
             cnnBDCba.Dispose()
@@ -884,10 +888,10 @@ Partial Public Class frmCba_AltMovLib
     End Sub
     Private Sub Inicializar_Registro()
         txtRef.Text = ""
-        ' Compares month only. In September with modMesOpe "09" the default is today, and
-        ' otherwise it is day modDia of the operating month. The value must fall inside the range
-        ' set by Rango_Fecha.
-        If StrDup(2 - Len(Today.Month.ToString), "0") + Today.Month.ToString = modMesOpe Then
+        ' Compares month and year. In September of year modAno with modMesOpe "09" the default is
+        ' today, and otherwise it is day modDia of the operating month. The value must fall inside
+        ' the range set by Rango_Fecha.
+        If StrDup(2 - Len(Today.Month.ToString), "0") + Today.Month.ToString = modMesOpe AndAlso Today.Year = CInt(modAno) Then
             dtpFec.Value = Today.Date
         Else
             dtpFec.Value = DateSerial(modAno, CInt(modMesOpe), CInt(modDia))
@@ -1181,9 +1185,11 @@ Partial Public Class frmCba_AltMovLib
         'Borrar movimientos
         'NOTA:  Sin preguntar, borra los que transfirió de Contabilidad
 
-        Borrar_MovLib()
         'Seleccionar movimientos de Auxiliar
         Leer_AuxiliarCnt()
+        If bolErrorCnt Then Exit Sub
+
+        Borrar_MovLib()
 
         ' Opened once for the whole loop. Grabar_MovLib runs each INSERT through Actualiza_datos2,
         ' which uses cnnBDCba as it stands. Borrar_MovLib, called before this, opens and disposes
@@ -1268,6 +1274,7 @@ Partial Public Class frmCba_AltMovLib
         End Try
     End Sub
     Private Sub Leer_AuxiliarCnt()
+        bolErrorCnt = False
 
         Try
 
@@ -1289,6 +1296,7 @@ Partial Public Class frmCba_AltMovLib
             End If
         Catch ex As Exception
             MessageBox.Show("Error al exhibir grid: " & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            bolErrorCnt = True
         Finally
             dapCnt.Dispose()
             dasCnt.Dispose()
@@ -1446,6 +1454,7 @@ Partial Public Class frmCba_AltMovLib
         End Try
     End Sub
     Private Sub Proceso_Grabar()
+        bolGrabar = False
         Try
             cnnBDCbaCdx.ConnectionString = modstrcnnBDCba
             cnnBDCbaCdx.Open()
@@ -1619,9 +1628,11 @@ Partial Public Class frmCba_AltMovLib
             ' Rows are sent one command at a time. If one fails, Update stops there, and rows
             ' already sent stay written.
             dapCdx.Update(dasCdx, "tblCdx")
+            bolGrabar = True
             Beep()
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
+            Exit Sub
         Finally
             dapCdx.Dispose()
             cnnBDCbaCdx.Close()
