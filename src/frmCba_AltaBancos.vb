@@ -176,7 +176,7 @@ Public Class frmCba_AltaBancos
                 Inicializa_MensajeCuentax()
             Case 22
                 ' With no logo selected, a save stores NULL in CbaBco_Logo.
-                PicLogoBanco.Image = Nothing
+                Asigna_Logo(Nothing)
                 cmbBan.SelectedItem = Nothing
                 cmbBan.Text = ""
         End Select
@@ -311,10 +311,16 @@ Public Class frmCba_AltaBancos
             ' bare file names. If the file can't be loaded, the picture box keeps the image it
             ' had.
             imgLogo = Image.FromFile(strPF & modPathDirSie & modPathDirLog & "\" & cmbBan.SelectedItem)
-            PicLogoBanco.Image = imgLogo
+            Asigna_Logo(imgLogo)
         Catch excBan As Exception 'No exhibe logo
             imgLogo = Nothing
         End Try
+    End Sub
+
+    Private Sub Asigna_Logo(ByVal imgNueva As Image)
+        Dim imgAnt As Image = PicLogoBanco.Image
+        PicLogoBanco.Image = imgNueva
+        If imgAnt IsNot Nothing AndAlso imgAnt IsNot imgNueva Then imgAnt.Dispose()
     End Sub
 
     Private Sub cmnuConCatCen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmnuConCatCen.Click
@@ -375,7 +381,7 @@ Public Class frmCba_AltaBancos
         Try
             frmConCatCta.ShowDialog()
             If modClaveCnt = "" Then
-                txtCc1.Focus()
+                txtCc1x.Focus()
             Else
                 ' Same layout as the ledger account; this fills the dollar complementary boxes.
                 txtCc1x.Text = Mid(modClaveCnt, 1, 4)
@@ -427,7 +433,7 @@ Public Class frmCba_AltaBancos
         ' as "-1".
         cmbTipBan.SelectedIndex = 0
         cmbTipBan.SelectedItem = Nothing
-        PicLogoBanco.Image = Nothing
+        Asigna_Logo(Nothing)
         cmbBan.SelectedItem = Nothing
         cmbBan.Text = ""
         ' Changing the radios raises their CheckedChanged handlers, which set the dollar frame and
@@ -597,7 +603,7 @@ Public Class frmCba_AltaBancos
                         ' Nothing.
                         cmbBan.SelectedItem = strBan
                         imgLogo = Image.FromFile(strPF & modPathDirSie & modPathDirLog & "\" & cmbBan.SelectedItem)
-                        PicLogoBanco.Image = imgLogo
+                        Asigna_Logo(imgLogo)
                     Catch excBan As Exception
                         imgLogo = Nothing
                     End Try
@@ -638,7 +644,7 @@ Public Class frmCba_AltaBancos
         Finally
             cmdBan.Dispose()
             dapBan.Dispose()
-            darBan.Close()
+            If darBan IsNot Nothing Then darBan.Close()
             cnnBDCba.Close()
             cnnBDCba.Dispose()
         End Try
@@ -799,9 +805,10 @@ Public Class frmCba_AltaBancos
                 '---
                 dapBan.InsertCommand = New SqlClient.SqlCommand(strBan, cnnBDCba)
                 strDatos = strBan
-                ' Actualiza_datos shows and absorbs its own errors, so the audit entry and the
-                ' monthly rows still follow when the INSERT fails.
+                ' Actualiza_datos shows its own errors; when the INSERT fails, the audit entry and
+                ' the monthly rows are skipped.
                 Call Actualiza_datos()
+                If bolError Then Exit Try
                 strTipo = "A"
                 strActividad = "Alta: Banco. " & txtBan.Text & ", " & txtNom.Text & " " & txtCtaBan.Text.Trim
                 Call Registra_seguridad()
@@ -916,12 +923,14 @@ Public Class frmCba_AltaBancos
     Private Sub Actualiza_datos()
         'ACTUALIZA TABLA
         Try
+            bolError = False
             cnnBDCba.ConnectionString = modstrcnnBDCba
             cnnBDCba.Open()
             cmdDatos = New SqlClient.SqlCommand(strDatos, cnnBDCba)
             cmdDatos.ExecuteNonQuery()
         Catch excBan As Exception
             MessageBox.Show("Error al actualizar datos:" & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            bolError = True
         Finally
             cmdDatos.Dispose()
             cnnBDCba.Close()
@@ -1488,6 +1497,7 @@ Public Class frmCba_AltaBancos
     ''' </summary>
     Private Sub Leer_NomCta()
         'LEER TABLA catalogo de cuentas 
+        strCtaM123 = Nothing
         Try
             cnnBDCntNomCta.ConnectionString = modstrcnnBDCnt
             cnnBDCntNomCta.Open()
