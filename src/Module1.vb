@@ -362,6 +362,19 @@ Module Module1
 
 #End Region
 
+    Public Function EscapaLike(ByVal strValor As String) As String
+        ' Wraps LIKE wildcards and brackets in brackets so they match literally.
+        Dim sb As New System.Text.StringBuilder
+        For Each c As Char In strValor
+            If c = "*"c OrElse c = "%"c OrElse c = "["c OrElse c = "]"c Then
+                sb.Append("[").Append(c).Append("]")
+            Else
+                sb.Append(c)
+            End If
+        Next
+        Return sb.ToString
+    End Function
+
     ''' <summary>
     ''' Upper bound 10 gives eleven slots, indices 0 to 10.
     ''' </summary>

@@ -202,7 +202,7 @@ Public Class frmCba_ConCli
 
         ' Quotes are doubled for the RowFilter literal, e.g. O'Neil gives (aNom LIKE 'O''Neil*'),
         ' a starts-with match.
-        strFilNombre = "(aNom LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
+        strFilNombre = "(aNom LIKE " & PreparaStr(EscapaLike(txtNombre.Text) & "*") & ")"
 
         strFiltro = ""
 
