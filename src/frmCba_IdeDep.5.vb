@@ -71,7 +71,7 @@ Partial Public Class frmCba_IdeDep
                 Cursor.Current = Cursors.WaitCursor
                 Try
                     ' Any filter combo with nothing selected throws on SelectedItem.ToString, and
-                    ' the empty Catch then ends the case without printing or logging.
+                    ' the Catch then shows the error and ends the case without printing or logging.
                     modRep = 14
                     modFiltros = txtBco.Text.Trim() + " " + lblNomBco.Text.Trim() + ",  Cta:" + lblCtaBco.Text.Trim()
                     modFiltros = modFiltros + "  -   Mes:" + cmbFilMes.SelectedItem.ToString + " Sta:" + cmbFilSta.SelectedItem.ToString + " Iva:" + cmbFilIva.SelectedItem.ToString + " Dec:" + cmbFilMesDec.SelectedItem.ToString
@@ -83,11 +83,14 @@ Partial Public Class frmCba_IdeDep
                         ' report closes, and Exhibe_Cdx then redraws the grid from it.
                         davCdxAnt = New DataView
                         davCdxAnt = davCdx
-                        Cargar_Vista()
-                        modDataView = davCdx
-                        frmImp.ShowDialog()
-                        davCdx = davCdxAnt
-                        Exhibe_Cdx()
+                        Try
+                            Cargar_Vista()
+                            modDataView = davCdx
+                            frmImp.ShowDialog()
+                        Finally
+                            davCdx = davCdxAnt
+                            Exhibe_Cdx()
+                        End Try
                     Else
                         modDataView = davCdx
                         frmImp.ShowDialog()
@@ -104,6 +107,7 @@ Partial Public Class frmCba_IdeDep
                     Registra_seguridad()
 
                 Catch Ex As Exception
+                    MessageBox.Show(Ex.Message.ToString)
                 End Try
                 Cursor.Current = Cursors.Default
 
