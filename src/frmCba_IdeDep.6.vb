@@ -11,10 +11,13 @@ Partial Public Class frmCba_IdeDep
 
     ''' <summary>
     ''' Opens the connection, runs strDatos and then closes and disposes the connection. Errors are
-    ''' only shown, not rethrown, so callers carry on as if the update succeeded.
+    ''' shown, not rethrown, and bolFalloActualiza is set so callers can tell the update failed.
     ''' </summary>
+    Private bolFalloActualiza As Boolean
+
     Private Sub Actualiza_datos()
         'para bases de datos CBA ACTUALIZA CONNECTION STRING
+        bolFalloActualiza = False
         Try
             cnnBDCba.ConnectionString = modstrcnnBDCba
 
@@ -22,6 +25,7 @@ Partial Public Class frmCba_IdeDep
             cmdDatos = New SqlClient.SqlCommand(strDatos, cnnBDCba)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            bolFalloActualiza = True
             MessageBox.Show("Error al actualizar datos:" & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
@@ -316,8 +320,9 @@ Partial Public Class frmCba_IdeDep
     End Sub
 
     Private Sub Proceso_Registrar()
-        Registra_EnGrid()
         Grabar_Registro()
+        If bolFalloActualiza Then Exit Sub
+        Registra_EnGrid()
         Finalizar_ProcesoRegistrar()
         bolNuevoCdx = True
         cmbSta.Focus()
@@ -388,7 +393,6 @@ Partial Public Class frmCba_IdeDep
     ''' </summary>
     Private Sub Registra_EnGrid()
         strFechaG = Format(dtpFec.Value.Date, "yyyyMMdd").ToString
-        strDes = txtComent.Text.Trim
         bolNuevoCdx = False
 
         If bolNuevoCdx = True Then
@@ -398,6 +402,7 @@ Partial Public Class frmCba_IdeDep
             strNom = ""
             strErp = "CBA"
             strTrf = "0"
+            strDes = txtComent.Text.Trim
 
             Dim drwReg As DataRowView
 
@@ -418,8 +423,7 @@ Partial Public Class frmCba_IdeDep
                 MessageBox.Show(ex.Message.ToString)
             End Try
         Else
-            ' The grid row is updated before the database UPDATE runs, so the grid shows the new
-            ' values even if the save then fails.
+            ' The grid row is updated only after the database UPDATE has succeeded.
             Try
                 ' The Grl combos are read by the same index to get the description text. Their
                 ' item order must match cmbSta, cmbIva and cmbMes.
