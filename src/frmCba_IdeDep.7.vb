@@ -9,6 +9,8 @@ Partial Public Class frmCba_IdeDep
 
 #Region " Declaración de Variables "
 
+    Private bolPeriodoErr As Boolean
+
 #End Region
 
 #Region " Rutinas del Catálogo "
@@ -95,6 +97,7 @@ Partial Public Class frmCba_IdeDep
 
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
+            Return
 
         Finally
             dapCdx.Dispose()
@@ -102,7 +105,7 @@ Partial Public Class frmCba_IdeDep
             cnnBDCbaCdx.Dispose()
         End Try
 
-        ' Balances are written and the form is reset even when saving the rows fails.
+        ' Balances are written and the form is reset once the rows are saved.
         Actualizar_Saldos()
 
         Proceso_cancelar()
@@ -324,6 +327,8 @@ Partial Public Class frmCba_IdeDep
 
         cnnBDCba.ConnectionString = modstrcnnBDCba
         cnnBDCba.Open()
+        bolPeriodoErr = False
+        Try
 
         intMax = intK
         Parametros_ProgressBar()
@@ -350,15 +355,19 @@ Partial Public Class frmCba_IdeDep
             Case 7
         End Select
 
-        Dim intNumCnx() As Integer = {1}
-        FileClose(intNumCnx)
+        Finally
+            Dim intNumCnx() As Integer = {1}
+            FileClose(intNumCnx)
 
-        PBar1.Visible = False
+            PBar1.Visible = False
 
-        cnnBDCba.Close()
-        cnnBDCba.Dispose()
+            cnnBDCba.Close()
+            cnnBDCba.Dispose()
+        End Try
 
         Exhibe_Cdx()
+
+        If bolPeriodoErr Then Return
 
         Actualizar_Saldos()
 
@@ -488,6 +497,7 @@ Partial Public Class frmCba_IdeDep
                     cnnBDCba.Close()
                     cnnBDCba.Dispose()
 
+                    bolPeriodoErr = True
                     Return
                 End If
 
