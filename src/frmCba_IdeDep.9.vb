@@ -231,7 +231,7 @@ Partial Public Class frmCba_IdeDep
         Finally
             cmdCba.Dispose()
             dapCba.Dispose()
-            darCba.Close()
+            If Not darCba Is Nothing Then darCba.Close()
         End Try
     End Sub
 
@@ -251,8 +251,8 @@ Partial Public Class frmCba_IdeDep
                                   Optional ByVal Password As String = "", _
                                   Optional ByVal DataSource As String = "") As String
 
-        ' When cnnBDCnt is already open no attempt is made and success is reported.
-        If Me.cnnBDCnt.State <> ConnectionState.Open Then
+        ' When cnnBDOpe is already open no attempt is made and success is reported.
+        If Me.cnnBDOpe.State <> ConnectionState.Open Then
             Try
                 cnnBDOpe.ConnectionString = modstrcnnBDOpe
                 cnnBDOpe.Open()
