@@ -230,7 +230,7 @@ Public Class frmCba_ManLibParConc
                     strTrfL = "1"
                     Proceso_TransfMovimientos()
                     tbaPrincipal.Buttons(4).Enabled = False
-                    PBar1.Dispose()
+                    PBar1.Visible = False
                     Cursor.Current = Cursors.Default
                 End If
             Case 10 'Borrar
@@ -636,6 +636,11 @@ Public Class frmCba_ManLibParConc
                     '--------------------------------------------------------------
                     'Logotipo
                     Try
+                        If imgLogo IsNot Nothing Then
+                            PicLogoBanco.Image = Nothing
+                            imgLogo.Dispose()
+                            imgLogo = Nothing
+                        End If
                         strBan = darBan.GetString(7).Trim
                         ' The stored file name is looked up in cmbBan, which holds the .jpg names
                         ' found at load, and then loaded from the logo folder. A missing file
@@ -1396,6 +1401,7 @@ Public Class frmCba_ManLibParConc
         ' Reloads from the database so the transferred rows and new totals appear. The opening
         ' balance shown is then replaced by decSalIniCnt.
         Exhibe_Cdx()
+        decSalIniCnt = decSalIni
         lblSalIni.Text = Format(decSalIniCnt, "#,##0.00")
         decSalFin = decSalIniCnt + decTotDep - decTotChe
         If decSalFin < 0 Then
