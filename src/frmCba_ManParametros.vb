@@ -93,12 +93,14 @@ Public Class frmCba_ManParametros
             Case 2 'Grabar
                 Try
                     Grabar_parametros()
+                    If bolError Then Exit Try
                     strMsg = ""
                     ' strVecSeg holds the flag string as it was loaded. Only flags whose character
                     ' changed go into the audit text, e.g. ", ModSalLib1, CnxCnt0".
                     If Mid(modVecCba, 1, 1) <> Mid(strVecSeg, 1, 1) Then strMsg = strMsg & ", ModSalLib" & Mid(modVecCba, 1, 1)
                     If Mid(modVecCba, 2, 1) <> Mid(strVecSeg, 2, 1) Then strMsg = strMsg & ", ModSalBan" & Mid(modVecCba, 2, 1)
                     If Mid(modVecCba, 3, 1) <> Mid(strVecSeg, 3, 1) Then strMsg = strMsg & ", CopDes" & Mid(modVecCba, 3, 1)
+                    If Mid(modVecCba, 4, 1) <> Mid(strVecSeg, 4, 1) Then strMsg = strMsg & ", NomCom" & Mid(modVecCba, 4, 1)
 
 
 
@@ -112,7 +114,7 @@ Public Class frmCba_ManParametros
                     Registra_seguridad()
                     Me.Close()
                 Catch ex As Exception
-
+                    MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
 
 
@@ -223,7 +225,7 @@ Public Class frmCba_ManParametros
         Finally
             cmdCba.Dispose()
             dapCba.Dispose()
-            darCba.Close()
+            If darCba IsNot Nothing Then darCba.Close()
             cnnBDCba.Close()
             cnnBDCba.Dispose()
         End Try
@@ -262,9 +264,10 @@ Public Class frmCba_ManParametros
             cmdDatos.ExecuteNonQuery()
 
         Catch ex As Exception
-            ' Errors are shown here and not rethrown, so after a failed update Grabar_parametros
-            ' carries on and the form still closes.
+            ' Errors are shown here and not rethrown; bolError tells the callers that the update
+            ' failed.
             MessageBox.Show("Error al actualizar datos:" & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            bolError = True
         Finally
             cmdDatos.Dispose()
             cnnBDCba.Close()
@@ -277,6 +280,7 @@ Public Class frmCba_ManParametros
 
         ' Flag positions in modVecCba are 1 book balances, 2 bank balance, 3 copy description, 4
         ' trade name, 10 accounting interface and 11 lock reconciled items.
+        bolError = False
         If chkSalLib.Checked = True Then Mid(modVecCba, 1, 1) = "1" Else Mid(modVecCba, 1, 1) = "0"
         If chkSalBan.Checked = True Then Mid(modVecCba, 2, 1) = "1" Else Mid(modVecCba, 2, 1) = "0"
         If chkCop.Checked = True Then Mid(modVecCba, 3, 1) = "1" Else Mid(modVecCba, 3, 1) = "0"
@@ -286,14 +290,15 @@ Public Class frmCba_ManParametros
 
 
         ' This uses the same whole-number rounding as on load, so "15.7" is saved as 16. Empty or
-        ' non-numeric text makes CDec throw, and the caller's Try swallows it before the database
+        ' non-numeric text makes CDec throw, and the caller's Try reports it before the database
         ' is touched.
         mIvaZf = CInt(CDec(txtIvaZf.Text))
         mIvaInt = CInt(CDec(txtIvaInt.Text))
 
+        If Len(mVecIva) < 9 Then mVecIva = Mid(mVecIva & StrDup(9, "0"), 1, 9)
         For intI = 1 To 9
             ' The Mid statement overwrites characters in place and never lengthens the string, so
-            ' mVecIva must already hold at least nine characters. Position n matches CheckBoxn.
+            ' mVecIva is padded to nine characters before the loop. Position n matches CheckBoxn.
             If ctrlChk(intI).Checked = True Then Mid(mVecIva, intI, 1) = "1" Else Mid(mVecIva, intI, 1) = "0"
         Next
 
@@ -308,6 +313,7 @@ Public Class frmCba_ManParametros
             dapCba.UpdateCommand = New SqlClient.SqlCommand(strPrm, cnnBDCba)
             strDatos = strPrm
             Call Actualiza_datos()
+            If bolError Then Exit Sub
             Beep()
 
         Catch ex As Exception
@@ -486,15 +492,23 @@ Public Class frmCba_ManParametros
     End Sub
 
     Private Sub txtIvaZf_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtIvaZf.LostFocus
-        mIvaZf = CInt(CDec(txtIvaZf.Text))
-        ' The rounded whole rate is shown with two decimals, so 7.6 shows as "8.00". Empty or
-        ' non-numeric text makes CDec throw here.
-        txtIvaZf.Text = Format(mIvaZf, "#0.00")
+        Try
+            mIvaZf = CInt(CDec(txtIvaZf.Text))
+            ' The rounded whole rate is shown with two decimals, so 7.6 shows as "8.00". Empty or
+            ' non-numeric text makes CDec throw here.
+            txtIvaZf.Text = Format(mIvaZf, "#0.00")
+        Catch ex As Exception
+            MessageBox.Show(MsgErr(2), "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
     End Sub
 
     Private Sub txtIvaInt_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtIvaInt.LostFocus
-        mIvaInt = CInt(CDec(txtIvaInt.Text))
-        txtIvaInt.Text = Format(mIvaInt, "#0.00")
+        Try
+            mIvaInt = CInt(CDec(txtIvaInt.Text))
+            txtIvaInt.Text = Format(mIvaInt, "#0.00")
+        Catch ex As Exception
+            MessageBox.Show(MsgErr(2), "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
     End Sub
 
     Private Sub cmsConCtaContab_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmsConCtaContab.Click
