@@ -52,6 +52,7 @@ Partial Public Class frmCba_MesAud
                 ' exception.
                 Me.Close()
             Catch exError
+                MessageBox.Show(exError.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
         End If
     End Sub
@@ -115,7 +116,7 @@ Partial Public Class frmCba_MesAud
         Finally
             cmdCba.Dispose()
             dapCba.Dispose()
-            darCba.Close()
+            If darCba IsNot Nothing Then darCba.Close()
             cnnBDCba.Close()
             cnnBDCba.Dispose()
         End Try
@@ -131,6 +132,7 @@ Partial Public Class frmCba_MesAud
             cmdDatos.ExecuteNonQuery()
         Catch exErrorTran
             MessageBox.Show("Error al actualizar datos:" & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         Finally
             cmdDatos.Dispose()
             cnnBDCba.Close()
@@ -149,7 +151,7 @@ Partial Public Class frmCba_MesAud
             Beep()
         Catch exErrorTran
             MessageBox.Show(exErrorTran.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            Return
+            Throw
         Finally
             dapCba.Dispose()
         End Try
