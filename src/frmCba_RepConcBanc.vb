@@ -221,6 +221,7 @@ Public Class frmCba_RepConcBanc
                 ' Leer_SaldoEnBancos, and Leer_Libros must replace davCdx before the sort, the
                 ' totals and the grid selection use it.
                 Call Leer_Libros()
+                cmbRep.SelectedIndex = 0
                 davCdx.Sort = "aTip, aFec, aRef"
                 Call Activa_Imprimir()
                 Call Exhibe_Totales()
@@ -331,11 +332,15 @@ Public Class frmCba_RepConcBanc
                             lblCtaBco.ForeColor = Color.Green
                     End Select
                     Try
+                        If imgLogo IsNot Nothing Then
+                            PicLogoBanco.Image = Nothing
+                            imgLogo.Dispose()
+                        End If
                         strBan = CType(darBan.GetString(7), String).Trim
                         ' cmbBan is a DropDownList filled by Proceso_CargarLogos. A name that is
                         ' not among the listed .jpg files leaves no selection, the path then has
                         ' no file name, and the Catch shows no new logo.
-                        cmbBan.SelectedItem = strBan
+                        cmbBan.SelectedIndex = cmbBan.Items.IndexOf(strBan)
                         imgLogo = Image.FromFile(strPF & modPathDirSie & modPathDirLog & "\" & cmbBan.SelectedItem)
                         PicLogoBanco.Image = imgLogo
                     Catch ex As Exception
@@ -366,7 +371,7 @@ Public Class frmCba_RepConcBanc
         Finally
             cmdBan.Dispose()
             dapBan.Dispose()
-            darBan.Close()
+            If darBan IsNot Nothing Then darBan.Close()
             cnnBDCba.Close()
             cnnBDCba.Dispose()
         End Try
@@ -400,7 +405,7 @@ Public Class frmCba_RepConcBanc
         Finally
             cmdSal.Dispose()
             dapSal.Dispose()
-            darSal.Close()
+            If darSal IsNot Nothing Then darSal.Close()
             cnnBDCbaSal.Close()
             cnnBDCbaSal.Dispose()
         End Try
@@ -428,7 +433,6 @@ Public Class frmCba_RepConcBanc
         lblSalLib2.Text = ""
         lblSalban2.Text = ""
         cmbRep.Enabled = True
-        Activa_Imprimir()
         lblMsg.Visible = False
         bolNuevoCdx = True
     End Sub
