@@ -610,6 +610,7 @@ Partial Public Class frmCba_RepMovConc
         Me.Tipo.Format = ""
         Me.Tipo.FormatInfo = Nothing
         Me.Tipo.HeaderText = "Tip"
+        Me.Tipo.MappingName = "aTip"
         Me.Tipo.NullText = ""
         Me.Tipo.ReadOnly = True
         Me.Tipo.Width = 30
