@@ -403,7 +403,7 @@ Partial Public Class frmCba_RepMovConc
         Finally
             cmdBan.Dispose()
             dapBan.Dispose()
-            darBan.Close()
+            If darBan IsNot Nothing Then darBan.Close()
             cnnBDCba.Close()
             cnnBDCba.Dispose()
         End Try
