@@ -131,21 +131,22 @@ Public Class frmCba_Saldos
                 txtBco.Text = ""
                 txtBco.Focus()
             Case 4
-                ' Any exception in saving or logging is discarded, and the form is cleared whether
-                ' or not the save went through.
+                ' Any exception in saving or logging is shown, and the form is cleared only when
+                ' the save and the log went through.
                 Try
                     Grabar_Saldos()
                     strTipo = "M"
                     strActividad = "Modificación: Saldos. " _
                                     & "Banco " & txtBco.Text.Trim & " " & lblNomBco.Text.Trim & " " & lblCtaBco.Text.Trim & " " & lblCtaBco.Text.Trim
                     Registra_seguridad()
+                    Inicializar_CamposTxt()
+                    ActivarInactivar(False)
+                    txtBco.Enabled = True
+                    txtBco.Text = ""
+                    txtBco.Focus()
                 Catch oExcep As Exception
+                    MessageBox.Show(oExcep.Message.ToString)
                 End Try
-                Inicializar_CamposTxt()
-                ActivarInactivar(False)
-                txtBco.Enabled = True
-                txtBco.Text = ""
-                txtBco.Focus()
             Case 6
                 Cursor.Current = Cursors.WaitCursor
                 Try
@@ -164,6 +165,7 @@ Public Class frmCba_Saldos
                     strActividad = "Reporte: Saldos " & modNomMes.Trim & ". Bco:" & txtBco.Text.Trim & " " & lblNomBco.Text.Trim & " " & lblCtaBco.Text.Trim
                     Registra_seguridad()
                 Catch oExcep As Exception
+                    MessageBox.Show(oExcep.Message.ToString)
                 End Try
                 Cursor.Current = Cursors.Default
         End Select
@@ -646,6 +648,10 @@ Public Class frmCba_Saldos
                         ' The path uses the combo's SelectedItem rather than strBan, so the logo
                         ' depends on the name having been listed by Proceso_CargarLogos; any load
                         ' failure skips the picture.
+                        If imgLogo IsNot Nothing Then
+                            PicLogoBanco.Image = Nothing
+                            imgLogo.Dispose()
+                        End If
                         imgLogo = Image.FromFile(strPF & modPathDirSie & modPathDirLog & "\" & cmbBan.SelectedItem)
                         PicLogoBanco.Image = imgLogo
                     Catch exc As Exception
@@ -671,7 +677,7 @@ Public Class frmCba_Saldos
         Finally
             cmdBan.Dispose()
             dapBan.Dispose()
-            darBan.Close()
+            If darBan IsNot Nothing Then darBan.Close()
             cnnBDCba.Close()
             cnnBDCba.Dispose()
         End Try
@@ -724,6 +730,7 @@ Public Class frmCba_Saldos
     Private Sub Leer_Saldos()
         cnnBDCba.ConnectionString = modstrcnnBDCba
         cnnBDCba.Open()
+        Try
         For intMes = 1 To 12
             strMes = StrDup(2 - Len(intMes.ToString), "0") & intMes.ToString
             strPrm = "SELECT * FROM CbaSal " _
@@ -750,8 +757,11 @@ Public Class frmCba_Saldos
             dapCba.Dispose()
             darCba.Close()
         Next
-        cnnBDCba.Close()
-        cnnBDCba.Dispose()
+        Finally
+            If darCba IsNot Nothing Then darCba.Close()
+            cnnBDCba.Close()
+            cnnBDCba.Dispose()
+        End Try
     End Sub
 
     ''' <summary>
@@ -1123,7 +1133,7 @@ Public Class frmCba_Saldos
         Finally
             cmdSal.Dispose()
             dapSal.Dispose()
-            darSal.Close()
+            If darSal IsNot Nothing Then darSal.Close()
             cnnBDCbaSal.Close()
             cnnBDCbaSal.Dispose()
         End Try
