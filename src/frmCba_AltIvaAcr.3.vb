@@ -128,9 +128,9 @@ Partial Public Class frmCba_AltIvaAcr
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString())
         Finally
-            cmdCdx.Dispose()
+            If cmdCdx IsNot Nothing Then cmdCdx.Dispose()
             dapCdx.Dispose()
-            darCdx.Close()
+            If darCdx IsNot Nothing Then darCdx.Close()
             cnnBDCdx.Close()
             cnnBDCdx.Dispose()
         End Try

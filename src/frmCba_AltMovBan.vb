@@ -61,7 +61,9 @@ Public Class frmCba_AltMovBan
     Private bolExisteRegistro As Boolean
     Private bolExisteBan As Boolean
     Private bolNuevoCdx As Boolean
+    Private bolGrabar As Boolean
     Private bolTrfEcb As Boolean
+    Private bolPeriodoErr As Boolean
     Private intI As Integer
     Private intK As Integer
     Private intMes As Integer
@@ -159,7 +161,7 @@ Public Class frmCba_AltMovBan
             Case 2
                 ' Se procedió a cancelar Captura de Registros solamente
                 Proceso_cancelar()
-            ' Proceso_cancelar runs whether or not the save or the log entry raised.
+            ' Proceso_cancelar runs once the save went through.
             Case 4
                 ' Presionó Botón de Grabar
                 Try
@@ -173,7 +175,7 @@ Public Class frmCba_AltMovBan
                 Catch ex As Exception
 
                 End Try
-                Proceso_cancelar()
+                If bolGrabar Then Proceso_cancelar()
 
             Case 6
                 ' Presionó Botón de Imprimir
@@ -251,7 +253,7 @@ Public Class frmCba_AltMovBan
                         ' send.
                         tbaPrincipal.Buttons(4).Enabled = False
                         Cursor.Current = Cursors.Default
-                        PBar1.Dispose()
+                        PBar1.Visible = False
                         Cursor.Current = Cursors.Default
                     End If
                 End If
@@ -497,15 +499,15 @@ Public Class frmCba_AltMovBan
     End Sub
 
     ''' <summary>
-    ''' decDep and decChe hold what Asigna_DepChe parsed on the last Enter in an amount field;
-    ''' Registra_EnGrid parses the boxes again. A reference is required only for a check greater
-    ''' than zero.
+    ''' decDep and decChe are parsed here by Asigna_DepChe from the current text of the amount
+    ''' boxes. A reference is required only for a check greater than zero.
     ''' </summary>
     Private Sub txtDes_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtDes.KeyDown
         If (e.KeyCode = Keys.Enter) Or (e.KeyCode = Keys.Down) Then
             ErrorProv.SetError(Me.txtDep, "")
             ErrorProv.SetError(Me.txtChe, "")
             ErrorProv.SetError(Me.txtRef, "")
+            Asigna_DepChe()
 
             If decDep = 0 And decChe = 0 Then
                 Beep()
@@ -624,8 +626,12 @@ Public Class frmCba_AltMovBan
 
                     End Select
                     Try
+                        If imgLogo IsNot Nothing Then
+                            PicLogoBanco.Image = Nothing
+                            imgLogo.Dispose()
+                        End If
                         strBan = darBan.GetString(7).Trim
-                        cmbBan.SelectedItem = strBan
+                        cmbBan.SelectedIndex = cmbBan.Items.IndexOf(strBan)
                         imgLogo = System.Drawing.Image.FromFile(strPF & modPathDirSie & modPathDirLog & "\" & cmbBan.SelectedItem)
                         PicLogoBanco.Image = imgLogo
                     Catch errcnv As Exception
@@ -675,7 +681,7 @@ Public Class frmCba_AltMovBan
         Finally
             cmdBan.Dispose()
             dapBan.Dispose()
-            darBan.Close()
+            If darBan IsNot Nothing Then darBan.Close()
             cnnBDCba.Close()
             cnnBDCba.Dispose()
         End Try
@@ -713,7 +719,7 @@ Public Class frmCba_AltMovBan
         Finally
             cmdSal.Dispose()
             dapSal.Dispose()
-            darSal.Close()
+            If darSal IsNot Nothing Then darSal.Close()
             cnnBDCbaSal.Close()
             cnnBDCbaSal.Dispose()
         End Try
@@ -962,12 +968,12 @@ Public Class frmCba_AltMovBan
     End Sub
 
     ''' <summary>
-    ''' Defaults to today when the current month number, padded so 3 becomes "03", equals modMesOpe;
-    ''' otherwise it defaults to day modDia of the operating month.
+    ''' Defaults to today when the current month number, padded so 3 becomes "03", equals modMesOpe
+    ''' in year modAno; otherwise it defaults to day modDia of the operating month.
     ''' </summary>
     Private Sub Inicializar_Registro()
         txtRef.Text = ""
-        If StrDup(2 - Len(Today.Month.ToString), "0") & Today.Month.ToString = modMesOpe Then
+        If StrDup(2 - Len(Today.Month.ToString), "0") & Today.Month.ToString = modMesOpe AndAlso Today.Year = CInt(modAno) Then
             dtpFec.Value = Today.Date
         Else
             dtpFec.Value = DateSerial(CInt(modAno), CInt(modMesOpe), CInt(modDia))
@@ -1118,7 +1124,7 @@ Public Class frmCba_AltMovBan
     ''' column of vwBan.
     ''' </summary>
     Private Sub Proceso_Grabar()
-
+        bolGrabar = False
         Try
             'Abre la conexión
             cnnBDCbaCdx.ConnectionString = modstrcnnBDCba
@@ -1198,16 +1204,17 @@ Public Class frmCba_AltMovBan
             ' Rows are sent one by one without a transaction. An error stops the remaining rows,
             ' while those already sent stay saved.
             dapCdx.Update(dasCdx, "tblCdx")
-
+            bolGrabar = True
             Beep()
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
+            Exit Sub
         Finally
             dapCdx.Dispose()
             cnnBDCbaCdx.Close()
             cnnBDCbaCdx.Dispose()
         End Try
-        ' Runs whether or not the save succeeded. Actualizar_Saldos must come before
+        ' Runs once the save succeeded. Actualizar_Saldos must come before
         ' Proceso_cancelar, which clears the balance labels and txtBco that Actualizar_Saldos
         ' reads.
         Actualizar_Saldos()
@@ -1375,6 +1382,7 @@ Public Class frmCba_AltMovBan
 
         cnnBDCba.ConnectionString = modstrcnnBDCba
         cnnBDCba.Open()
+        bolPeriodoErr = False
 
         intMax = intK
         Parametros_ProgressBar()
@@ -1404,6 +1412,7 @@ Public Class frmCba_AltMovBan
 
         ' Exhibe_Cdx recomputes decTotDep and decTotChe, which the closing balance below uses.
         Exhibe_Cdx()
+        If bolPeriodoErr Then Return
 
         ' bolTrfEcb is still True here, so Actualizar_Saldos stores the balances read from the
         ' file rather than those on the labels.
@@ -1512,6 +1521,7 @@ Public Class frmCba_AltMovBan
                     PBar1.Visible = False
                     cnnBDCba.Close()
                     cnnBDCba.Dispose()
+                    bolPeriodoErr = True
                     Exit Sub
                 End If
                 Try
@@ -1607,6 +1617,7 @@ Public Class frmCba_AltMovBan
                     PBar1.Visible = False
                     cnnBDCba.Close()
                     cnnBDCba.Dispose()
+                    bolPeriodoErr = True
                     Exit Sub
                 End If
                 Try
@@ -1721,6 +1732,7 @@ Public Class frmCba_AltMovBan
                     PBar1.Visible = False
                     cnnBDCba.Close()
                     cnnBDCba.Dispose()
+                    bolPeriodoErr = True
                     Exit Sub
                 End If
                 Try

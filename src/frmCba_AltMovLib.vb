@@ -572,7 +572,7 @@ Partial Public Class frmCba_AltMovLib
 
                     Try
                         strBan = darBan.GetString(7).Trim
-                        cmbBan.SelectedItem = strBan
+                        cmbBan.SelectedIndex = cmbBan.Items.IndexOf(strBan)
 
                         ' The logo file must be one of the .jpg names loaded into cmbBan by
                         ' Proceso_CargarLogos. If it is not, or it cannot be read, imgLogo is left
@@ -671,7 +671,7 @@ Partial Public Class frmCba_AltMovLib
         Finally
             cmdSal.Dispose()
             dapSal.Dispose()
-            darSal.Close()
+            If darSal IsNot Nothing Then darSal.Close()
 
             cnnBDCbaSal.Close()
             cnnBDCbaSal.Dispose()

@@ -601,7 +601,7 @@ Public Class frmCba_AltaBancos
                         ' The stored file name is matched against the names loaded by
                         ' Proceso_CargarLogos. A missing or unreadable file leaves imgLogo as
                         ' Nothing.
-                        cmbBan.SelectedItem = strBan
+                        cmbBan.SelectedIndex = cmbBan.Items.IndexOf(strBan)
                         imgLogo = Image.FromFile(strPF & modPathDirSie & modPathDirLog & "\" & cmbBan.SelectedItem)
                         Asigna_Logo(imgLogo)
                     Catch excBan As Exception
@@ -774,9 +774,10 @@ Public Class frmCba_AltaBancos
                 '---
                 dapBan.UpdateCommand = New SqlClient.SqlCommand(strBan, cnnBDCba)
                 strDatos = strBan
-                ' Actualiza_datos shows and absorbs its own errors, so the audit entry below still
-                ' follows when the statement fails.
+                ' Actualiza_datos shows its own errors; when the UPDATE fails, the audit entry is
+                ' skipped.
                 Call Actualiza_datos()
+                If bolError Then Exit Try
                 ' The audit type code matches the activity text: M for modification, A for alta
                 ' (new) and B for baja (delete).
                 strTipo = "M"
@@ -1541,7 +1542,7 @@ Public Class frmCba_AltaBancos
         Finally
             cmdCuenta.Dispose()
             dapCuenta.Dispose()
-            darCuenta.Close()
+            If darCuenta IsNot Nothing Then darCuenta.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
@@ -1749,7 +1750,7 @@ Public Class frmCba_AltaBancos
         Finally
             cmdNivInf.Dispose()
             dapNivInf.Dispose()
-            darNivInf.Close()
+            If darNivInf IsNot Nothing Then darNivInf.Close()
             cnnBDCnt2.Close()
             cnnBDCnt2.Dispose()
         End Try

@@ -149,7 +149,7 @@ Partial Public Class frmCba_IdeDep
                         Proceso_TransfMovimientos()
                         bolTrfEcb = False
                         Cursor.Current = Cursors.Default
-                        PBar1.Dispose()
+                        PBar1.Visible = False
                         Cursor.Current = Cursors.Default
                     End If
                 End If
@@ -518,8 +518,12 @@ Partial Public Class frmCba_IdeDep
                     End Select
 
                     Try
+                        If imgLogo IsNot Nothing Then
+                            PicLogoBanco.Image = Nothing
+                            imgLogo.Dispose()
+                        End If
                         strBan = darBan.GetString(7).Trim
-                        cmbBan.SelectedItem = strBan
+                        cmbBan.SelectedIndex = cmbBan.Items.IndexOf(strBan)
                         imgLogo = Image.FromFile(strPF + modPathDirSie + modPathDirLog + "\" & cmbBan.SelectedItem)
                         PicLogoBanco.Image = imgLogo
                     Catch Ex As Exception
@@ -577,7 +581,7 @@ Partial Public Class frmCba_IdeDep
         Finally
             cmdBan.Dispose()
             dapBan.Dispose()
-            darBan.Close()
+            If darBan IsNot Nothing Then darBan.Close()
             cnnBDCba.Close()
             cnnBDCba.Dispose()
         End Try
@@ -619,7 +623,7 @@ Partial Public Class frmCba_IdeDep
         Finally
             cmdSal.Dispose()
             dapSal.Dispose()
-            darSal.Close()
+            If darSal IsNot Nothing Then darSal.Close()
             cnnBDCbaSal.Close()
             cnnBDCbaSal.Dispose()
         End Try

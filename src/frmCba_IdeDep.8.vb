@@ -73,6 +73,7 @@ Partial Public Class frmCba_IdeDep
                     PBar1.Visible = False
                     cnnBDCba.Close()
                     cnnBDCba.Dispose()
+                    bolPeriodoErr = True
                     Exit Sub
                 End If
 
@@ -582,7 +583,7 @@ Partial Public Class frmCba_IdeDep
             cmbFilMes.SelectedIndex.ToString) & ")"
         strFilSta = "(aDepSta = " & PreparaStr(cmbFilSta.SelectedIndex.ToString) & ")"
         ' Prefix match on the depositor name; * is the DataView wildcard.
-        strFilNom = "(aDepNomDep LIKE " & PreparaStr(txtFilNomDep.Text & "*") & ")"
+        strFilNom = "(aDepNomDep LIKE " & PreparaStr(EscapaLike(txtFilNomDep.Text) & "*") & ")"
         strFilIva = "(aDepTabIva = " & PreparaStr(cmbFilIva.SelectedIndex.ToString) & ")"
         strFilMesDec = "(aDepMesDec = " & PreparaStr(cmbFilMesDec.SelectedIndex.ToString) & ")"
         strFiltro = "" 'Limpiar filtro

@@ -439,7 +439,7 @@ Partial Public Class frmCba_IdeDep
         Finally
             cmdCba.Dispose()
             dapCba.Dispose()
-            darCba.Close()
+            If darCba IsNot Nothing Then darCba.Close()
             cnnBDCba.Close()
             cnnBDCba.Dispose()
         End Try

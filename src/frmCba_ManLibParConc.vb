@@ -89,6 +89,7 @@ Public Class frmCba_ManLibParConc
 
     Private decSalIniLib, decSalIniBan As Decimal
     Private bolErrorNum As Boolean
+    Private bolErrorCnt As Boolean
     Private imgLogo As Image
     Private strPF As String
     Private intCRI As Integer
@@ -176,7 +177,7 @@ Public Class frmCba_ManLibParConc
                     Registra_seguridad()
                 Catch exc As Exception
                 End Try
-                Proceso_cancelar()
+                If bolGrabar Then Proceso_cancelar()
             Case 6 'Imprimir
                 Cursor.Current = Cursors.WaitCursor
 
@@ -516,8 +517,9 @@ Public Class frmCba_ManLibParConc
             ErrorProv.SetError(txtDep, "")    'Elimina error
             ErrorProv.SetError(txtChe, "")    'Elimina error
             ErrorProv.SetError(txtRef, "")    'Elimina error
-            ' decDep and decChe hold the values from the last Asigna_DepChe call in the amount
-            ' fields, not a fresh read. A cheque must carry a reference.
+            ' decDep and decChe are parsed here by Asigna_DepChe from the current text of the
+            ' amount boxes. A cheque must carry a reference.
+            Asigna_DepChe()
             If decDep = 0 And decChe = 0 Then
                 Beep()
                 ErrorProv.SetError(txtDep, "El depósito o cheque, debe tener un valor mayor de cero")
@@ -645,7 +647,7 @@ Public Class frmCba_ManLibParConc
                         ' The stored file name is looked up in cmbBan, which holds the .jpg names
                         ' found at load, and then loaded from the logo folder. A missing file
                         ' leaves imgLogo as Nothing.
-                        cmbBan.SelectedItem = strBan
+                        cmbBan.SelectedIndex = cmbBan.Items.IndexOf(strBan)
                         imgLogo = Image.FromFile(strPF & modPathDirSie & modPathDirLog & "\" & cmbBan.SelectedItem)
                         PicLogoBanco.Image = imgLogo
                     Catch exc As Exception
@@ -1014,9 +1016,9 @@ Public Class frmCba_ManLibParConc
 
         txtRef.Text = ""
         ' Today's date is the default only when the calendar month equals the operating month,
-        ' e.g. modMesOpe "03" in any March. Otherwise day modDia of the operating month in modAno
-        ' is used. DateSerial rolls a day past the month's end into the next month.
-        If StrDup(2 - Len(Today.Month.ToString), "0") & Today.Month.ToString = modMesOpe Then
+        ' e.g. modMesOpe "03" in March of modAno. Otherwise day modDia of the operating month in
+        ' modAno is used. DateSerial rolls a day past the month's end into the next month.
+        If StrDup(2 - Len(Today.Month.ToString), "0") & Today.Month.ToString = modMesOpe AndAlso Today.Year = CInt(modAno) Then
             dtpFec.Value = Today.Date
         Else
             dtpFec.Value = DateSerial(modAno, modMesOpe, modDia)
@@ -1350,19 +1352,20 @@ Public Class frmCba_ManLibParConc
     End Sub
 
     ''' <summary>
-    ''' Replaces the month's ledger-sourced book movements for this bank. Order matters.
-    ''' Borrar_MovLib runs first through Actualiza_datos, which opens and closes cnnBDCba on its
-    ''' own. Only after that is cnnBDCba opened here and kept open for every Grabar_MovLib insert
+    ''' Replaces the month's ledger-sourced book movements for this bank. Order matters. A failed
+    ''' ledger read stops before anything is deleted. Borrar_MovLib then runs through
+    ''' Actualiza_datos, which opens and closes cnnBDCba on its own. Only after that is cnnBDCba opened here and kept open for every Grabar_MovLib insert
     ''' through Actualiza_datos2. Opening it earlier would make the Open inside Actualiza_datos fail
     ''' on an already open connection. Rows typed on this screen carry aTrfL "0" and survive a
     ''' repeated transfer.
     ''' </summary>
     Private Sub Proceso_TransfMovimientos()
 
+        Leer_AuxiliarCnt()
+        If bolErrorCnt Then Exit Sub
+
         '**Borra movimientos de cnt ya transferidos
         Borrar_MovLib()
-
-        Leer_AuxiliarCnt()
 
         ' Every Open in this form is preceded by setting ConnectionString because Dispose on a
         ' SqlConnection clears it. The same connection objects are reused after each Dispose.
@@ -1433,7 +1436,7 @@ Public Class frmCba_ManLibParConc
     End Sub
 
     Private Sub Leer_AuxiliarCnt()
-
+        bolErrorCnt = False
         Try
             cnnBDCnt.ConnectionString = modstrcnnBDCnt
             cnnBDCnt.Open()
@@ -1455,6 +1458,7 @@ Public Class frmCba_ManLibParConc
 
         Catch exc As Exception
             MessageBox.Show("Error al exhibir grid: " & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            bolErrorCnt = True
         Finally
             dapCnt.Dispose()
             dasCnt.Dispose()
@@ -1645,6 +1649,7 @@ Public Class frmCba_ManLibParConc
         Dim cmdDelCdx As SqlClient.SqlCommand
         Dim cmdInsCdx As SqlCommand
         Dim cmdUpdCdx As SqlCommand
+        bolGrabar = False
         Try
             cnnBDCbaCdx.ConnectionString = modstrcnnBDCba
             cnnBDCbaCdx.Open()
@@ -1810,9 +1815,11 @@ Public Class frmCba_ManLibParConc
             ' Only rows changed since the last load are sent. Unchanged rows produce no
             ' statements.
             dapCdx.Update(dasCdx, "tblCdx")
+            bolGrabar = True
             Beep()
         Catch exc As Exception
             MessageBox.Show(exc.Message.ToString)
+            Exit Sub
         Finally
             dapCdx.Dispose()
             cnnBDCbaCdx.Close()

@@ -358,8 +358,12 @@ Partial Public Class frmCba_RepMovConc
                             lblCtaBco.ForeColor = System.Drawing.Color.Green
                     End Select
                     Try
+                        If imgLogo IsNot Nothing Then
+                            PicLogoBanco.Image = Nothing
+                            imgLogo.Dispose()
+                        End If
                         strBan = darBan.GetString(7).Trim
-                        cmbBan.SelectedItem = strBan
+                        cmbBan.SelectedIndex = cmbBan.Items.IndexOf(strBan)
                         ' The logo path is the program folder plus the logo directory plus the
                         ' file name taken from the account row. A missing file throws, and the
                         ' Catch leaves imgLogo as Nothing.
@@ -446,7 +450,7 @@ Partial Public Class frmCba_RepMovConc
         Finally
             cmdSal.Dispose()
             dapSal.Dispose()
-            darSal.Close()
+            If darSal IsNot Nothing Then darSal.Close()
             cnnBDCbaSal.Close()
             cnnBDCbaSal.Dispose()
         End Try

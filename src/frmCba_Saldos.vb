@@ -644,7 +644,7 @@ Public Class frmCba_Saldos
                     End Select
                     Try
                         strBan = darBan.GetString(7).Trim
-                        cmbBan.SelectedItem = strBan
+                        cmbBan.SelectedIndex = cmbBan.Items.IndexOf(strBan)
                         ' The path uses the combo's SelectedItem rather than strBan, so the logo
                         ' depends on the name having been listed by Proceso_CargarLogos; any load
                         ' failure skips the picture.
@@ -1086,7 +1086,7 @@ Public Class frmCba_Saldos
         Finally
             cmdBan.Dispose()
             dapBan.Dispose()
-            darBan.Close()
+            If darBan IsNot Nothing Then darBan.Close()
             cnnBDCba.Close()
             cnnBDCba.Dispose()
         End Try
