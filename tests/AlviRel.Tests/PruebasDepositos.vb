@@ -18,9 +18,12 @@ Public Class PruebasDepositos
         Assert.That(frm.lblTotDepIde.Text, [Is].EqualTo("125,000.00"))
 
         Entorno.Elegir(frm, 3)
+        Dim dav As DataView = CType(Entorno.Campo(frm, "davCdx"), DataView)
+        Dim strDes As String = dav(3)("aDes").ToString
         frm.cmbSta.SelectedIndex = 1
         frm.cmbIva.SelectedIndex = 2
         Assert.That(frm.lblIvaInt.Text, [Is].EqualTo("1,600.00"))
+        frm.txtComent.Text = "Pago de la factura"
         frm.txtDoc.Text = "F-1003"
         frm.txtNomDep.Text = "Juan Pérez López"
         frm.cmbMes.SelectedIndex = 3
@@ -36,6 +39,8 @@ Public Class PruebasDepositos
         Assert.That(dep("CbaBan_DepNomDep").ToString, [Is].EqualTo("Juan Pérez López"))
         Assert.That(dep("CbaBan_DepMesDec").ToString, [Is].EqualTo("3"))
         Assert.That(frm.lblTotDepIde.Text, [Is].EqualTo("136,600.00"))
+        Assert.That(dav(frm.grdCdx.CurrentRowIndex)("aDes").ToString, [Is].EqualTo(strDes))
+        Assert.That(dav(frm.grdCdx.CurrentRowIndex)("aDepComent").ToString, [Is].EqualTo("Pago de la factura"))
         frm.Close()
     End Sub
 

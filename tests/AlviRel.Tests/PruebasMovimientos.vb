@@ -143,9 +143,11 @@ Public Class PruebasMovimientos
             "03/03/2008,DEPOSITO EN EFECTIVO,""35,000.00"",,""231,500.00""",
             "02/04/2008,DEPOSITO DE ABRIL,""9,000.00"",,""240,500.00""")
         frm.txtArch.Text = "001032008"
+        Dim decSalBan As Decimal = SaldoBanco("001", "03")
         Respuestas.Encolar(DialogResult.Yes)
         Entorno.Boton(frm, "tbaPrincipal", 8)
-        Assert.That(String.Join("|", Respuestas.Mensajes), Does.Contain("Debe cambiarse de período"))
+        Assert.That(String.Join("|", Respuestas.Mensajes), Does.Contain("Debe cambiarse de período").And.Not.Contain("TRANSFERIDO"))
+        Assert.That(SaldoBanco("001", "03"), [Is].EqualTo(decSalBan))
         Assert.That(Entorno.Cba("SELECT * FROM CbaBan WHERE CbaBan_Des = @p0", "DEPOSITO DE ABRIL").Rows.Count, [Is].EqualTo(0))
         frm.Close()
     End Sub
@@ -264,6 +266,13 @@ Public Class PruebasMovimientos
         Assert.That(Entorno.Cba("SELECT * FROM CbaSeguridad WHERE CbaSeguridad_Tip = @p0 AND CbaSeguridad_Act LIKE @p1", "A", "Alta: Partida en Conciliación. Ref:88 %").Rows.Count, [Is].EqualTo(1))
         Assert.That(Entorno.Cba("SELECT * FROM CbaSeguridad WHERE CbaSeguridad_Tip = @p0 AND CbaSeguridad_Act LIKE @p1", "B", "Baja: Partida en Conciliación. Ref:0000000088 %").Rows.Count, [Is].EqualTo(1))
         Assert.That(Entorno.Cba("SELECT * FROM CbaSeguridad WHERE CbaSeguridad_Tip = @p0 AND CbaSeguridad_Act LIKE @p1", "M", "Modificación: Partidas en Conciliación. Marzo. Bco:001 BANAMEX 1234567").Rows.Count, [Is].EqualTo(1))
+        ' La transferencia de Contabilidad conserva el saldo inicial exhibido.
+        frm.txtBco.Text = "001"
+        Entorno.Tecla(frm, "txtBco_KeyDown", "txtBco", Keys.Enter)
+        Dim strSalIni As String = frm.lblSalIni.Text
+        Respuestas.Encolar(DialogResult.Yes)
+        Entorno.Boton(frm, "tbaPrincipal", 8)
+        Assert.That(frm.lblSalIni.Text, [Is].EqualTo(strSalIni).And.Not.EqualTo("0.00"))
         frm.Close()
     End Sub
 
@@ -297,6 +306,13 @@ Public Class PruebasMovimientos
             Capturar(frm, "", "", "500", "CHEQUE SIN REFERENCIA")
             Assert.That(err.GetError(Texto(frm, "txtRef")), Does.Contain("referencia"), frm.Name)
             Assert.That(Vista(frm).Count, [Is].EqualTo(intRen), frm.Name)
+            ' Tras registrar un renglón, Enter en la descripción sin importes no repite los del
+            ' renglón anterior.
+            Capturar(frm, "", "700", "0", "DEPOSITO")
+            Texto(frm, "txtDes").Text = "SOLO DESCRIPCION"
+            Entorno.Tecla(frm, "txtDes_KeyDown", "txtDes", Keys.Enter)
+            Assert.That(err.GetError(Texto(frm, "txtDep")), Does.Contain("mayor de cero"), frm.Name)
+            Assert.That(Vista(frm).Count, [Is].EqualTo(intRen + 1), frm.Name)
             frm.Close()
         Next
     End Sub

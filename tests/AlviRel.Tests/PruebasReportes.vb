@@ -43,6 +43,12 @@ Public Class PruebasReportes
         Assert.That(rep.ParameterValues("Mes"), [Is].EqualTo("Marzo"))
         Assert.That(rep.ParameterValues("Encabezado"), Does.StartWith("001 BANAMEX"))
         Assert.That(Entorno.Cba("SELECT * FROM CbaSeguridad WHERE CbaSeguridad_Tip = @p0 AND CbaSeguridad_Act LIKE @p1", "R", "%:: Conciliación ::%").Rows.Count, [Is].EqualTo(1))
+        ' Un tipo elegido antes de la cuenta no cambia el saldo conciliado.
+        Entorno.Boton(frm, "tbaPrincipal", 2)
+        frm.cmbRep.SelectedIndex = 2
+        frm.txtBco.Text = "001"
+        Assert.That(frm.lblTot.Text, [Is].EqualTo("5"))
+        Assert.That(frm.lblMsg.Text, [Is].EqualTo("Conciliado"))
         frm.Close()
     End Sub
 
