@@ -1,4 +1,5 @@
 Imports System.Data.SqlClient
+Imports System.Globalization.CultureInfo
 
 Partial Public Class frmCba_AltIvaAcr
     Inherits System.Windows.Forms.Form
@@ -50,7 +51,7 @@ Partial Public Class frmCba_AltIvaAcr
             Try
                 strPrm = "UPDATE CbaPrm" & _
                     " SET" & _
-                    " CbaPrm_IvaFav = " & PreparaStr(mIvaFav) & _
+                    " CbaPrm_IvaFav = " & PreparaStr(mIvaFav.ToString(InvariantCulture)) & _
                     " WHERE CbaPrm_Cve = " & PreparaStr("0001")
                 '
                 dapCba.UpdateCommand = New SqlCommand(strPrm, cnnBDCdx)

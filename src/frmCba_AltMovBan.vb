@@ -2,6 +2,7 @@ Option Explicit On
 
 Imports System.Data.SqlClient
 Imports System.IO
+Imports System.Globalization.CultureInfo
 ''' <summary>
 ''' Screen for one bank account's checks and deposits in the operating month. Manual changes stay in
 ''' the dataset until Grabar, while statement imports write straight to CbaBan.
@@ -1460,7 +1461,7 @@ Public Class frmCba_AltMovBan
         Else
             strMesOpe = CStr(Val(modMesOpe - 1))
             strMesOpe = StrDup(2 - Len(strMesOpe.Trim), "0") & strMesOpe.Trim
-            strBan = "UPDATE CbaSal SET CbaSal_Ban = " & PreparaStr(CStr(decSalIniEcb)) & " WHERE CbaSal_Bco = " & _
+            strBan = "UPDATE CbaSal SET CbaSal_Ban = " & PreparaStr(decSalIniEcb.ToString(InvariantCulture)) & " WHERE CbaSal_Bco = " & _
             PreparaStr(txtBco.Text) & " AND CbaSal_Mes = " & PreparaStr(strMesOpe)
 
             dapBan.UpdateCommand = New SqlCommand(strBan, cnnBDCba)
@@ -1471,7 +1472,7 @@ Public Class frmCba_AltMovBan
 
         strMesOpe = CStr(Val(modMesOpe))
         strMesOpe = StrDup(2 - Len(strMesOpe.Trim), "0") & strMesOpe.Trim
-        strBan = "UPDATE CbaSal SET CbaSal_Ban = " & PreparaStr(CStr(decSalFinEcb)) & " WHERE CbaSal_Bco = " & _
+        strBan = "UPDATE CbaSal SET CbaSal_Ban = " & PreparaStr(decSalFinEcb.ToString(InvariantCulture)) & " WHERE CbaSal_Bco = " & _
         PreparaStr(txtBco.Text) & " AND CbaSal_Mes = " & PreparaStr(strMesOpe)
 
         dapBan.UpdateCommand = New SqlCommand(strBan, cnnBDCba)
@@ -1859,11 +1860,11 @@ Public Class frmCba_AltMovBan
             PreparaStr(strFechaG) & "," & _
             PreparaStr(strDes) & "," & _
             PreparaStr(strRef) & "," & _
-            PreparaStr(CStr(decDep)) & "," & _
-            PreparaStr(CStr(decChe)) & "," & _
+            PreparaStr(decDep.ToString(InvariantCulture)) & "," & _
+            PreparaStr(decChe.ToString(InvariantCulture)) & "," & _
             PreparaStr(strErp) & "," & _
             PreparaStr(strTrf) & "," & _
-            PreparaStr(CStr(decDep)) & "," & _
+            PreparaStr(decDep.ToString(InvariantCulture)) & "," & _
             PreparaStr(CStr(0)) & "," & _
             PreparaStr("0") & "," & _
             PreparaStr("0") & "," & _

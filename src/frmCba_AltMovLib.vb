@@ -1,6 +1,7 @@
 Option Strict Off
 Option Explicit On
 Imports System.Data.SqlClient
+Imports System.Globalization.CultureInfo
 
 Partial Public Class frmCba_AltMovLib
 
@@ -1422,23 +1423,23 @@ Partial Public Class frmCba_AltMovLib
                 PreparaStr(strNomL) + "," + _
                 PreparaStr(strDesL) + "," + _
                 PreparaStr(strRefL) + "," + _
-                PreparaStr(CStr(decDepL)) + "," + _
-                PreparaStr(CStr(decCheL)) + "," + _
+                PreparaStr(decDepL.ToString(InvariantCulture)) + "," + _
+                PreparaStr(decCheL.ToString(InvariantCulture)) + "," + _
                 PreparaStr(strErpL) + "," + _
                 PreparaStr(strTrfL) + "," + _
                 PreparaStr(strMesB) + "," + _
                 PreparaStr(strFechaG) + "," + _
                 PreparaStr(strDesB) + "," + _
                 PreparaStr(strRefB) + "," + _
-                PreparaStr(CStr(decDepB)) + "," + _
-                PreparaStr(CStr(decCheB)) + "," + _
+                PreparaStr(decDepB.ToString(InvariantCulture)) + "," + _
+                PreparaStr(decCheB.ToString(InvariantCulture)) + "," + _
                 PreparaStr(strErpB) + "," + _
                 PreparaStr(strTrfB) + "," + _
                 PreparaStr(strRef) + "," + _
                 PreparaStr(strFechaG) + "," + _
                 PreparaStr(strDes) + "," + _
-                PreparaStr(CStr(decLib)) + "," + _
-                PreparaStr(CStr(decBan)) + "," + _
+                PreparaStr(decLib.ToString(InvariantCulture)) + "," + _
+                PreparaStr(decBan.ToString(InvariantCulture)) + "," + _
                 PreparaStr(strTip) + "," + _
                 PreparaStr(CStr(intDia)) + "," + _
                 PreparaStr(strSta) + ")"
@@ -1679,7 +1680,7 @@ Partial Public Class frmCba_AltMovLib
 
             'actualizar CbaSal
             strBan = "UPDATE CbaSal SET " + _
-                     "CbaSal_Lib = " + PreparaStr(CStr(decSalIniCnt)) + _
+                     "CbaSal_Lib = " + PreparaStr(decSalIniCnt.ToString(InvariantCulture)) + _
                      " WHERE " + _
                      "CbaSal_Bco = " + PreparaStr(txtBco.Text) + " AND " + _
                      "CbaSal_Mes = " + PreparaStr(strMesOpe)
@@ -1693,7 +1694,7 @@ Partial Public Class frmCba_AltMovLib
 
         'actualizar CbaSal
         strBan = "UPDATE CbaSal SET " + _
-                 "CbaSal_Lib = " + PreparaStr(CStr(decSalFinCnt)) + _
+                 "CbaSal_Lib = " + PreparaStr(decSalFinCnt.ToString(InvariantCulture)) + _
                  " WHERE " + _
                  "CbaSal_Bco = " + PreparaStr(txtBco.Text) + " AND " + _
                  "CbaSal_Mes = " + PreparaStr(strMesOpe)

@@ -1,4 +1,5 @@
 Imports System.Data.SqlClient
+Imports System.Globalization.CultureInfo
 ''' <summary>
 ''' Data-entry form for bank accounts in CbaBco. A three-digit key loads an existing account or
 ''' starts a new one, the ledger and dollar accounts are checked against CntCat, and a new account
@@ -767,8 +768,8 @@ Public Class frmCba_AltaBancos
                     " ,CbaBco_Mon = " & PreparaStr(strMon) & _
                     " ,CbaBco_CtaCom = " & PreparaStr(strCtaComp) & _
                     " ,CbaBco_Logo = " & PreparaStr(strLogo) & _
-                    " ,CbaBco_SalIniLib = " & PreparaStr(decSalIni) & _
-                    " ,CbaBco_SalIniBan = " & PreparaStr(decSalIniBan) & _
+                    " ,CbaBco_SalIniLib = " & PreparaStr(decSalIni.ToString(InvariantCulture)) & _
+                    " ,CbaBco_SalIniBan = " & PreparaStr(decSalIniBan.ToString(InvariantCulture)) & _
                     " ,CbaBco_Ban = " & PreparaStr(strTipBan) & _
                     " WHERE CbaBco_Bco = " & PreparaStr(txtBan.Text)
                 '---
@@ -799,8 +800,8 @@ Public Class frmCba_AltaBancos
                         PreparaStr(strMon.Trim) & "," & _
                         PreparaStr(strCtaComp.Trim) & "," & _
                         PreparaStr(strLogo.Trim) & "," & _
-                        PreparaStr((decSalIni)) & "," & _
-                        PreparaStr((decSalIniBan)) & "," & _
+                        PreparaStr(decSalIni.ToString(InvariantCulture)) & "," & _
+                        PreparaStr(decSalIniBan.ToString(InvariantCulture)) & "," & _
                         PreparaStr(strTipBan.Trim) & "," & _
                         PreparaStr(StrDup(12, "0")) & ")"
                 '---

@@ -1,5 +1,6 @@
 Imports System.Data.SqlClient
 Imports CrystalDecisions.CrystalReports.Engine
+Imports System.Globalization.CultureInfo
 
 Partial Public Class frmCba_IdeDep
     Inherits System.Windows.Forms.Form
@@ -334,12 +335,12 @@ Partial Public Class frmCba_IdeDep
     ''' </summary>
     Private Sub Grabar_Registro()
         strBan = "UPDATE CbaBan SET " & _
-        "CbaBan_DepNoIde = " & PreparaStr(CDec(lblDepNoIde.Text)) & " " & _
-        ",CbaBan_DepIde = " & PreparaStr(CDec(lblDepIde.Text)) & " " & _
+        "CbaBan_DepNoIde = " & PreparaStr(CDec(lblDepNoIde.Text).ToString(InvariantCulture)) & " " & _
+        ",CbaBan_DepIde = " & PreparaStr(CDec(lblDepIde.Text).ToString(InvariantCulture)) & " " & _
         ",CbaBan_DepSta = " & PreparaStr(Me.cmbSta.SelectedIndex.ToString.Trim) & " " & _
         ",CbaBan_DepTabIva = " & PreparaStr(Me.cmbIva.SelectedIndex.ToString.Trim) & " " & _
-        ",CbaBan_DepIvaZf = " & PreparaStr(CDec(lblIvaZf.Text)) & " " & _
-        ",CbaBan_DepIvaInt = " & PreparaStr(CDec(lblIvaInt.Text)) & " " & _
+        ",CbaBan_DepIvaZf = " & PreparaStr(CDec(lblIvaZf.Text).ToString(InvariantCulture)) & " " & _
+        ",CbaBan_DepIvaInt = " & PreparaStr(CDec(lblIvaInt.Text).ToString(InvariantCulture)) & " " & _
         ",CbaBan_DepDoc = " & PreparaStr(txtDoc.Text.Trim) & " " & _
         ",CbaBan_DepNomDep = " & PreparaStr(txtNomDep.Text.Trim) & " " & _
         ",CbaBan_DepComent = " & PreparaStr(txtComent.Text.Trim) & " " & _

@@ -1,5 +1,6 @@
 Option Strict Off
 Option Explicit On
+Imports System.Globalization.CultureInfo
 Partial Public Class frmCba_IdeDep
     Inherits System.Windows.Forms.Form
 
@@ -401,7 +402,7 @@ Partial Public Class frmCba_IdeDep
         ' January stores the opening balance on the bank row in CbaBco. Other months store it as
         ' the balance of the previous month in CbaSal.
         If modMesOpe = "01" Then
-            strBan = "UPDATE CbaBco SET CbaBco_SalIniBan = " & PreparaStr(decSalIniEcb) & _
+            strBan = "UPDATE CbaBco SET CbaBco_SalIniBan = " & PreparaStr(decSalIniEcb.ToString(InvariantCulture)) & _
                                 " WHERE CbaBco_Bco = " & PreparaStr(txtBco.Text)
 
             dapBan.UpdateCommand = New SqlClient.SqlCommand(strBan, cnnBDCba)
@@ -415,7 +416,7 @@ Partial Public Class frmCba_IdeDep
             strMesOpe = Val(modMesOpe - 1)
             strMesOpe = StrDup(2 - Len(strMesOpe.Trim), "0") & strMesOpe.Trim
 
-            strBan = "UPDATE CbaSal SET CbaSal_Ban = " & PreparaStr(decSalIniEcb) & _
+            strBan = "UPDATE CbaSal SET CbaSal_Ban = " & PreparaStr(decSalIniEcb.ToString(InvariantCulture)) & _
                                     " WHERE CbaSal_Bco = " & PreparaStr(txtBco.Text) & _
                                     " AND CbaSal_Mes = " & PreparaStr(strMesOpe)
 
@@ -429,7 +430,7 @@ Partial Public Class frmCba_IdeDep
         strMesOpe = Val(modMesOpe)
         strMesOpe = StrDup(2 - Len(strMesOpe.Trim), "0") & strMesOpe.Trim
 
-        strBan = "UPDATE CbaSal SET CbaSal_Ban = " & PreparaStr(decSalFinEcb) & _
+        strBan = "UPDATE CbaSal SET CbaSal_Ban = " & PreparaStr(decSalFinEcb.ToString(InvariantCulture)) & _
                             " WHERE CbaSal_Bco = " & PreparaStr(txtBco.Text) & _
                             " AND CbaSal_Mes = " & PreparaStr(strMesOpe)
 

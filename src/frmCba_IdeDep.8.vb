@@ -5,6 +5,7 @@ Imports System.IO.StreamWriter
 Imports CrystalDecisions.CrystalReports.Engine
 Imports CrystalDecisions.ReportSource
 Imports CrystalDecisions.Shared
+Imports System.Globalization.CultureInfo
 
 Partial Public Class frmCba_IdeDep
     Inherits System.Windows.Forms.Form
@@ -201,11 +202,11 @@ Partial Public Class frmCba_IdeDep
             strBan = "INSERT INTO CbaBan VALUES (" & PreparaStr(txtBco.Text.Trim) & "," &
                 PreparaStr(modMesOpe) & "," & PreparaStr(strFechaG) & "," &
                 PreparaStr(strDes) & "," & PreparaStr(strRef) & "," &
-                PreparaStr(decDep) & "," & PreparaStr(decChe) & "," &
+                PreparaStr(decDep.ToString(InvariantCulture)) & "," & PreparaStr(decChe.ToString(InvariantCulture)) & "," &
                 PreparaStr(strErp) & "," & PreparaStr(strTrf) & "," &
-                PreparaStr(decDepNoIde) & "," & PreparaStr(decDepIde) & "," &
+                PreparaStr(decDepNoIde.ToString(InvariantCulture)) & "," & PreparaStr(decDepIde.ToString(InvariantCulture)) & "," &
                 PreparaStr(strDepSta) & "," & PreparaStr(strDepTabIva) & "," &
-                PreparaStr(decIvaZf) & "," & PreparaStr(decIvaInt) & "," &
+                PreparaStr(decIvaZf.ToString(InvariantCulture)) & "," & PreparaStr(decIvaInt.ToString(InvariantCulture)) & "," &
                 PreparaStr(strDepDoc) & "," & PreparaStr(strDepNomDep) & "," &
                 PreparaStr(strDepComent) & "," & PreparaStr(strDepMesDec) & ")"
 
@@ -400,7 +401,7 @@ Partial Public Class frmCba_IdeDep
 
                         '...Si el consecutivo del registro es válido, modificar el registro.
                         If intCon > 0 Then
-                            strBan = "UPDATE CbaBan SET CbaBan_DepNoIde = " & PreparaStr(decDep1) &
+                            strBan = "UPDATE CbaBan SET CbaBan_DepNoIde = " & PreparaStr(decDep1.ToString(InvariantCulture)) &
                             " ,CbaBan_DepIde = " & PreparaStr(0) &
                             " ,CbaBan_DepSta = " & PreparaStr("0") &
                             " ,CbaBan_DepTabIva = " & PreparaStr("0") &

@@ -1,6 +1,7 @@
 Option Strict Off
 Option Explicit On
 Imports System.Data.SqlClient
+Imports System.Globalization.CultureInfo
 Partial Public Class frmCba_IdeDep
     Inherits System.Windows.Forms.Form
 
@@ -356,7 +357,7 @@ Partial Public Class frmCba_IdeDep
                 Leer_mIvaFav()
                 Try
                     strPrm = "UPDATE CbaPrm" & _
-                             " SET CbaPrm_IvaFav = " & PreparaStr(mIvaFav) & _
+                             " SET CbaPrm_IvaFav = " & PreparaStr(mIvaFav.ToString(InvariantCulture)) & _
                              " WHERE CbaPrm_Cve = " & PreparaStr("0001")
                     dapCba.UpdateCommand = New SqlCommand(strPrm, cnnBDCba)
                     strDatos = strPrm

@@ -1,5 +1,6 @@
 Imports System.Data.SqlClient
 Imports System.IO
+Imports System.Globalization.CultureInfo
 Public Class frmCba_ManCieAnu
     Inherits System.Windows.Forms.Form
 
@@ -620,15 +621,15 @@ Public Class frmCba_ManCieAnu
 
             'Actualiza saldo inicial del mes de enero
             'Deja en cero los saldos del resto de los meses
-            strBan = "UPDATE CbaBco SET CbaBco_SalIniLib = " & PreparaStr(decLib) _
-            & " ,CbaBco_SalIniBan = " & PreparaStr(decBan) _
+            strBan = "UPDATE CbaBco SET CbaBco_SalIniLib = " & PreparaStr(decLib.ToString(InvariantCulture)) _
+            & " ,CbaBco_SalIniBan = " & PreparaStr(decBan.ToString(InvariantCulture)) _
             & " ,CbaBco_Aud = " & PreparaStr(StrDup(12, "0")) _
             & " WHERE CbaBco_Bco = " & PreparaStr(strCtaBco)
             strDatos = strBan
             Actualiza_Datos2()
 
-            strBan = "UPDATE CbaSal SET CbaSal_Lib = " & PreparaStr(decLib) _
-             & " ,CbaSal_Ban = " & PreparaStr(decBan) _
+            strBan = "UPDATE CbaSal SET CbaSal_Lib = " & PreparaStr(decLib.ToString(InvariantCulture)) _
+             & " ,CbaSal_Ban = " & PreparaStr(decBan.ToString(InvariantCulture)) _
              & " WHERE CbaSal_Bco = " & PreparaStr(strCtaBco.Trim) _
              & " AND CbaSal_Mes = " & PreparaStr("01")
             strDatos = strBan

@@ -1,4 +1,5 @@
 Imports System.Data.SqlClient
+Imports System.Globalization.CultureInfo
 
 Public Class frmCba_ManLibParConc
     Inherits System.Windows.Forms.Form
@@ -1604,23 +1605,23 @@ Public Class frmCba_ManLibParConc
             & PreparaStr(strNomL) & "," _
             & PreparaStr(strDesL) & "," _
             & PreparaStr(strRefL) & "," _
-            & PreparaStr(decDepL) & "," _
-            & PreparaStr(decCheL) & "," _
+            & PreparaStr(decDepL.ToString(InvariantCulture)) & "," _
+            & PreparaStr(decCheL.ToString(InvariantCulture)) & "," _
             & PreparaStr(strErpL) & "," _
             & PreparaStr(strTrfL) & "," _
             & PreparaStr(strMesB) & "," _
             & PreparaStr(strFechaG) & "," _
             & PreparaStr(strDesB) & "," _
             & PreparaStr(strRefB) & "," _
-            & PreparaStr(decDepB) & "," _
-            & PreparaStr(decCheB) & "," _
+            & PreparaStr(decDepB.ToString(InvariantCulture)) & "," _
+            & PreparaStr(decCheB.ToString(InvariantCulture)) & "," _
             & PreparaStr(strErpB) & "," _
             & PreparaStr(strTrfB) & "," _
             & PreparaStr(strRef) & "," _
             & PreparaStr(strFechaG) & "," _
             & PreparaStr(strDes) & "," _
-            & PreparaStr(decLib) & "," _
-            & PreparaStr(decBan) & "," _
+            & PreparaStr(decLib.ToString(InvariantCulture)) & "," _
+            & PreparaStr(decBan.ToString(InvariantCulture)) & "," _
             & PreparaStr(strTip) & "," _
             & PreparaStr(intDias) & "," _
             & PreparaStr(strSta) & ")"

@@ -1,3 +1,4 @@
+Imports System.Globalization.CultureInfo
 ''' <summary>
 ''' This settings form loads the single CbaPrm row and shows the flags, rates and VAT-bearing
 ''' deposit types. It saves them back and records the changed flags in the audit log.
@@ -342,7 +343,7 @@ Public Class frmCba_ManParametros
             ' intI is the loop counter of Grabar_parametros, so CbaIva row 1 gets the border-zone
             ' rate and row 2 the interior rate. Called from anywhere else, it would update
             ' whatever row intI last held.
-            strPrm = "UPDATE CbaIva SET CbaIva_Por = " & PreparaStr(CStr(decIva)) & " WHERE CbaIva_Cve = " & PreparaStr(CStr(intI))
+            strPrm = "UPDATE CbaIva SET CbaIva_Por = " & PreparaStr(decIva.ToString(InvariantCulture)) & " WHERE CbaIva_Cve = " & PreparaStr(CStr(intI))
             dapCba.UpdateCommand = New SqlClient.SqlCommand(strPrm, cnnBDCba)
             strDatos = strPrm
             Call Actualiza_datos()

@@ -1,4 +1,5 @@
 Imports System.Data.SqlClient
+Imports System.Globalization.CultureInfo
 
 ''' <summary>
 ''' Screen that shows and edits the twelve monthly book balances, bank balances and exchange rates
@@ -856,9 +857,9 @@ Public Class frmCba_Saldos
             strMes = StrDup(2 - Len(intMes.ToString), "0") & intMes.ToString
             Try
                 strPrm = "UPDATE CbaSal SET " _
-                        & "CbaSal_Lib = " & PreparaStr(decLib(intMes)) & ", " _
-                        & "CbaSal_Ban = " & PreparaStr(decBan(intMes)) & ", " _
-                        & "CbaSal_Tc = " & PreparaStr(decTc(intMes)) & " " _
+                        & "CbaSal_Lib = " & PreparaStr(decLib(intMes).ToString(InvariantCulture)) & ", " _
+                        & "CbaSal_Ban = " & PreparaStr(decBan(intMes).ToString(InvariantCulture)) & ", " _
+                        & "CbaSal_Tc = " & PreparaStr(decTc(intMes).ToString(InvariantCulture)) & " " _
                         & "WHERE CbaSal_Bco = " & PreparaStr(txtBco.Text.Trim) & " AND " _
                         & "CbaSal_Mes = " & PreparaStr(strMes)
                 dapCba.UpdateCommand = New SqlCommand(strPrm, cnnBDCba)
@@ -878,8 +879,8 @@ Public Class frmCba_Saldos
 
     ''' <summary>
     ''' Turns a value into an SQL literal: blank or whitespace gives unquoted NULL; anything else is
-    ''' trimmed and quoted with single quotes doubled, so O'Neil becomes 'O''Neil'. Decimal
-    ''' arguments arrive converted to text under the current culture.
+    ''' trimmed and quoted with single quotes doubled, so O'Neil becomes 'O''Neil'. Callers pass
+    ''' amounts as invariant-culture text.
     ''' </summary>
     Private Function PreparaStr(ByVal strValor As String) As String
         If strValor.Trim = "" Then
@@ -1020,7 +1021,7 @@ Public Class frmCba_Saldos
         ' two-digit CbaSal_Mes keys.
         strMesOpe = Val(modMesOpe)
         strMesOpe = StrDup(2 - Len(strMesOpe.Trim), "0") & strMesOpe.Trim
-        strBan = "UPDATE CbaSal SET CbaSal_Ban = " & PreparaStr(decSalFinEcb) & " WHERE CbaSal_Bco = " & PreparaStr(txtBco.Text) & " AND CbaSal_Mes = " & PreparaStr(strMesOpe)
+        strBan = "UPDATE CbaSal SET CbaSal_Ban = " & PreparaStr(decSalFinEcb.ToString(InvariantCulture)) & " WHERE CbaSal_Bco = " & PreparaStr(txtBco.Text) & " AND CbaSal_Mes = " & PreparaStr(strMesOpe)
         dapBan.UpdateCommand = New SqlCommand(strBan, cnnBDCba)
         ' Actualiza_datos runs whatever strDatos holds, so strDatos must be set right before each
         ' call.
@@ -1059,7 +1060,7 @@ Public Class frmCba_Saldos
         decSalFinEcb = (decSalIniLib + decDep) - decChe
         strMesOpe = Val(modMesOpe)
         strMesOpe = StrDup(2 - Len(strMesOpe.Trim), "0") & strMesOpe.Trim
-        strBan = "UPDATE CbaSal SET CbaSal_Lib = " & PreparaStr(decSalFinEcb) & " WHERE CbaSal_Bco = " & PreparaStr(txtBco.Text) & " AND CbaSal_Mes = " & PreparaStr(strMesOpe)
+        strBan = "UPDATE CbaSal SET CbaSal_Lib = " & PreparaStr(decSalFinEcb.ToString(InvariantCulture)) & " WHERE CbaSal_Bco = " & PreparaStr(txtBco.Text) & " AND CbaSal_Mes = " & PreparaStr(strMesOpe)
         dapBan.UpdateCommand = New SqlCommand(strBan, cnnBDCba)
         strDatos = strBan
         Actualiza_datos()
