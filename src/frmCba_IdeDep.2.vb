@@ -1,8 +1,0 @@
-Partial Public Class frmCba_IdeDep
-	Inherits System.Windows.Forms.Form
-
-#Region " Código generado por el Diseñador de Windows Forms "
-
-#End Region
-
-End Class
