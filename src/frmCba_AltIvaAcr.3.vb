@@ -11,7 +11,7 @@ Partial Public Class frmCba_AltIvaAcr
     ''' Msg_Error must run before anything that can show a validation message, since it fills the
     ''' MsgErr texts.
     ''' </summary>
-    Private Sub frmPru_AltaGrupo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCba_AltIvaAcr_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
         modClave = ""
@@ -32,7 +32,7 @@ Partial Public Class frmCba_AltIvaAcr
         tbaPrincipal.Buttons.Item(6).Visible = False
     End Sub
 
-    Private Sub frmPru_AltaGrupo_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
+    Private Sub frmCba_AltIvaAcr_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
         Inicializar_camposTxt()
         txtCve.Focus()
     End Sub

@@ -107,7 +107,7 @@ Public Class frmCba_AltMovBan
 
     End Sub
 
-    Private Sub frmCba_MesAud_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCba_AltMovBan_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' On 64-bit Windows the logo folders are looked up under Program Files (x86).
         strPF = System.Environment.GetEnvironmentVariable("processor_architecture")

@@ -109,7 +109,7 @@ Partial Public Class frmCba_AltMovLib
     Dim strVecAud As String
     Dim bolMesConc As Boolean
     Dim intUlt, intNumAud As Integer
-    Private Sub frmCba_MesAud_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCba_AltMovLib_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' This is the architecture of the running process. A 64-bit process reads the (x86)
         ' Program Files folder, where the logos are looked up.

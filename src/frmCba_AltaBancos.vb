@@ -92,7 +92,7 @@ Public Class frmCba_AltaBancos
     ''' strPF must be set before Proceso_CargarLogos builds the logos path. When the process reports
     ''' AMD64, the 32-bit Program Files folder is used.
     ''' </summary>
-    Private Sub frmCnt_AltaCenCosto_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCba_AltaBancos_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         strPF = System.Environment.GetEnvironmentVariable("processor_architecture")
         If strPF = "AMD64" Then
             strPF = System.Environment.GetEnvironmentVariable("programfiles(x86)")
@@ -122,7 +122,7 @@ Public Class frmCba_AltaBancos
     End Sub
 
 
-    Private Sub frmCnt_AltaCenCosto_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmCba_AltaBancos_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
         Call Inicializar_camposTxt()
         txtBan.Focus()
     End Sub

@@ -76,7 +76,7 @@ Public Class frmCba_ConCli
         If Not bolClose Then modClaveCli = ""
     End Sub
 
-    Private Sub frmMail_ConCli_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCba_ConCli_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         'Carga los parametros para los archivos de imaganes
         Carga_ParametrosImagenes()

@@ -10,7 +10,7 @@ Imports CrystalDecisions.Shared
 Partial Public Class frmCba_IdeDep
     Inherits System.Windows.Forms.Form
 
-    Private Sub frmCba_MesAud_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCba_IdeDep_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' strPF is the base folder for the bank logo path built in Leer_CtaBco.
         strPF = Environment.GetEnvironmentVariable("processor_architecture")
         If strPF = "AMD64" Then

@@ -62,7 +62,7 @@ Partial Public Class frmCba_ImpReportes
     Private strDirChp As String = "\Cheques Póliza\Reps"
     Private strMon As String
 
-    Private Sub frmChp_ImpReportes_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCba_ImpReportes_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The variable reflects the running process, so AMD64 means a 64-bit process, which must
         ' ask for the x86 Program Files folder by name. A 32-bit process reads x86, and its plain
         ' programfiles variable already points to the x86 folder.
@@ -80,7 +80,7 @@ Partial Public Class frmCba_ImpReportes
         System.Windows.Forms.Cursor.Current = Cursors.Default
     End Sub
 
-    Private Sub frmCnt_ImpReportes_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmCba_ImpReportes_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
         Dim i As Integer = modRep
     End Sub
     ''' <summary>

@@ -116,7 +116,7 @@ Public Class frmCba_ManCieAnu
     Private strCtaBco As String
     Private datFecha As Date
 
-    Private Sub frmCnt_CierreAnual_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCba_ManCieAnu_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         'Exhibe imágenes
         Carga_ParametrosImagenes()

@@ -115,7 +115,7 @@ Public Class frmCba_ManLibParConc
     Private intDias, intNumAud, intUlt As Integer
     Private strVecAud, strMesX As String
 
-    Private Sub frmCba_MesAud_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCba_ManLibParConc_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         'Obtiene ubicación de logos
         strPF = System.Environment.GetEnvironmentVariable("processor_architecture")

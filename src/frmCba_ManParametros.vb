@@ -63,7 +63,7 @@ Public Class frmCba_ManParametros
     Dim ctrlChk(9) As CheckBox
     Dim decIva As Decimal
 
-    Private Sub frmCnt_DatGrl_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCba_ManParametros_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo

@@ -29,7 +29,7 @@ Partial Public Class frmCba_MesAud
         'Add any initialization after the InitializeComponent() call
     End Sub
 
-    Private Sub frmCnt_MesAud_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCba_MesAud_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
         Leer_Parametros()

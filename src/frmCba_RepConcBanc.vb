@@ -99,7 +99,7 @@ Public Class frmCba_RepConcBanc
     Dim decSalIniCnt, decSalFinCnt As Decimal
     Dim decI, decDeb, decHab, decF, decIni, decFin As Decimal
 
-    Private Sub frmCba_MesAud_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCba_RepConcBanc_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The variable reports the process's bitness. Only a 64-bit process reads the (x86)
         ' folder; a 32-bit process on a 64-bit system sees "x86", and its programfiles already
         ' points to that folder.

@@ -125,7 +125,7 @@ Partial Public Class frmCba_RepMovConc
         InitializeComponent()
     End Sub
 
-    Private Sub frmCba_MesAud_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCba_RepMovConc_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         '
         strPF = System.Environment.GetEnvironmentVariable("processor_architecture")
         If strPF = "AMD64" Then

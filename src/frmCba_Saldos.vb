@@ -78,7 +78,7 @@ Public Class frmCba_Saldos
 
     End Sub
 
-    Private Sub frmCba_MesAud_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCba_Saldos_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Logos live under Program Files; on an AMD64 processor architecture the x86 Program Files
         ' folder is used instead.
         strPF = Environment.GetEnvironmentVariable("processor_architecture")
