@@ -431,7 +431,7 @@ Partial Public Class frmCba_AltIvaAcr
 
     Private Sub Leer_Fecha()
         '----Convierte fecha del grid al formato para Access
-        strFechaG = Format(datFec.Date, "yyyyMMdd").ToString
+        strFechaG = Format(datFec.Date, "yyyyMMdd")
 
         Try
             decTc = 0

@@ -991,7 +991,7 @@ Public Class frmCba_AltMovBan
     ''' </summary>
     Private Sub Registra_EnGrid()
 
-        strFechaG = Format(dtpFec.Value.Date, "yyyyMMdd").ToString
+        strFechaG = Format(dtpFec.Value.Date, "yyyyMMdd")
         strRef = txtRef.Text.Trim
 
         strDes = txtDes.Text.Trim
@@ -1509,7 +1509,7 @@ Public Class frmCba_AltMovBan
                 strMesX = Mid(strFec, 4, 2)
                 strAnoX = Mid(strFec, 7, 4)
                 datFec = DateSerial(CInt(strAnoX), CInt(strMesX), CInt(strDiaX))
-                strFechaG = Format(datFec.Date, "yyyyMMdd").ToString
+                strFechaG = Format(datFec.Date, "yyyyMMdd")
                 strMes = Month(datFec).ToString
                 strMes = StrDup(2 - Len(strMes.Trim), "0") & strMes.Trim
                 ' A line from another month stops the import, but rows already inserted from
@@ -1607,7 +1607,7 @@ Public Class frmCba_AltMovBan
                         strAnoX = Mid(strFec, 5, 4)
                 End Select
                 datFec = DateSerial(CInt(strAnoX), CInt(strMesX), CInt(strDiaX))
-                strFechaG = Format(datFec.Date, "yyyyMMdd").ToString
+                strFechaG = Format(datFec.Date, "yyyyMMdd")
                 strMes = Month(datFec).ToString
                 strMes = StrDup(2 - Len(strMes.Trim), "0") & strMes.Trim
                 If strMes <> modMesOpe Then
@@ -1722,7 +1722,7 @@ Public Class frmCba_AltMovBan
                     datFec = DateSerial(CInt(modAno), CInt(modMesOpe), 1)
                 End Try
 
-                strFechaG = Format(datFec.Date, "yyyyMMdd").ToString
+                strFechaG = Format(datFec.Date, "yyyyMMdd")
                 strMes = Month(datFec).ToString
                 strMes = StrDup(2 - Len(strMes.Trim), "0") & strMes.Trim
                 If strMes <> modMesOpe Then

@@ -903,7 +903,7 @@ Partial Public Class frmCba_AltMovLib
     End Sub
     Private Sub Registra_EnGrid()
 
-        strFechaG = Format(dtpFec.Value.Date, "yyyyMMdd").ToString
+        strFechaG = Format(dtpFec.Value.Date, "yyyyMMdd")
 
         Try
             decDepL = CDec(txtDep.Text)
@@ -1315,7 +1315,7 @@ Partial Public Class frmCba_AltMovLib
         Catch ex As Exception
             datFecL = Today.Date
         End Try
-        strFechaG = Format(datFecL.Date, "yyyyMMdd").ToString
+        strFechaG = Format(datFecL.Date, "yyyyMMdd")
 
         strMes = DateAndTime.Month(datFecL).ToString
         strMes = StrDup(2 - Len(strMes.Trim), "0") + strMes.Trim

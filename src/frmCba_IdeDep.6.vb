@@ -393,7 +393,7 @@ Partial Public Class frmCba_IdeDep
     ''' Copies the edit controls back into the current grid row, then recomputes the totals.
     ''' </summary>
     Private Sub Registra_EnGrid()
-        strFechaG = Format(dtpFec.Value.Date, "yyyyMMdd").ToString
+        strFechaG = Format(dtpFec.Value.Date, "yyyyMMdd")
         bolNuevoCdx = False
 
         If bolNuevoCdx = True Then

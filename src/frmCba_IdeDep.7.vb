@@ -480,7 +480,7 @@ Partial Public Class frmCba_IdeDep
                 End Select
 
                 datFec = DateSerial(CInt(strAnoX), CInt(strMesX), CInt(strDiaX))
-                strFechaG = Format(datFec.Date, "yyyyMMdd").ToString
+                strFechaG = Format(datFec.Date, "yyyyMMdd")
 
                 strMes = Month(datFec).ToString
                 strMes = StrDup(2 - Len(strMes.Trim), "0") & strMes.Trim

@@ -61,7 +61,7 @@ Partial Public Class frmCba_IdeDep
                     datFec = DateSerial(modAno, modMesOpe, 1)
                 End Try
 
-                strFechaG = Format(datFec.Date, "yyyyMMdd").ToString
+                strFechaG = Format(datFec.Date, "yyyyMMdd")
                 strMes = Month(datFec).ToString
                 ' Pads the month to two digits, 3 → "03", to match modMesOpe.
                 strMes = StrDup((2 - Len(strMes.Trim)), "0") & strMes.Trim

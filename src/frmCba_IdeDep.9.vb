@@ -204,7 +204,7 @@ Partial Public Class frmCba_IdeDep
     ''' amount of that row becomes 0.
     ''' </summary>
     Private Sub Leer_Fecha()
-        strFechaG = Format(datFec.Date, "yyyyMMdd").ToString
+        strFechaG = Format(datFec.Date, "yyyyMMdd")
 
         'Obtiene el precio del dolar
         Try
@@ -321,7 +321,7 @@ Partial Public Class frmCba_IdeDep
 
     Private Sub Actualizar_IvaFav()
         ' Val(modAno) minus one, padded to four digits.
-        strAnoPasado = Format(Val(modAno) - 1, "0000").ToString
+        strAnoPasado = Format(Val(modAno) - 1, "0000")
         ' Mid keeps the first 13 characters and appends the previous year, so modstrBDCba must be
         ' a 13-character prefix followed by the year.
         strBDAnoPasado = Mid(modstrBDCba, 1, 13) & strAnoPasado

@@ -203,7 +203,7 @@ Public Class frmCba_ManCieAnu
         pbar1.PerformStep()
 
         'Determina nombre de la Base de Datos nueva
-        strNuevoAno = Format(Val(modAno) + 1, "0000").ToString
+        strNuevoAno = Format(Val(modAno) + 1, "0000")
         ' Keeps the first 13 characters of the current name and appends the new year, so the name
         ' is expected to be a 13-character prefix followed by its four-digit year.
         strBDNva = Mid(modstrBDCba, 1, 13) & strNuevoAno
@@ -499,7 +499,7 @@ Public Class frmCba_ManCieAnu
         strBDAnt = modstrBDCba
 
         'Determina nombre de la Base de Datos nueva
-        strNuevoAno = Format(Val(modAno) + 1, "0000").ToString
+        strNuevoAno = Format(Val(modAno) + 1, "0000")
         strBDNva = Mid(modstrBDCba, 1, 13) & strNuevoAno
 
         Select Case modCnx

@@ -1043,7 +1043,7 @@ Public Class frmCba_ManLibParConc
         Catch exc As Exception
             datFecL = Today.Date
         End Try
-        strFechaG = Format(dtpFec.Value.Date, "yyyyMMdd").ToString
+        strFechaG = Format(dtpFec.Value.Date, "yyyyMMdd")
 
         Try
             decDepL = CDec(txtDep.Text)
@@ -1477,7 +1477,7 @@ Public Class frmCba_ManLibParConc
         Catch exc As Exception
             datFecL = Today.Date
         End Try
-        strFechaG = Format(datFecL.Date, "yyyyMMdd").ToString
+        strFechaG = Format(datFecL.Date, "yyyyMMdd")
         strMes = Month(datFecL).ToString
         strMes = StrDup(2 - Len(strMes.Trim), "0") & strMes.Trim
         Try

@@ -235,7 +235,7 @@ Public Class frmCba_RepConcBanc
                     lblMsg.Text = "Conciliado"
                 Else
                     Beep()
-                    lblMsg.Text = Format(decDif, "#,##0.00").ToString
+                    lblMsg.Text = Format(decDif, "#,##0.00")
                 End If
                 ' The box stays disabled until Proceso_cancelar. When modBan is "1" that button is
                 ' disabled too, so the account stays fixed for the life of the form.
@@ -317,10 +317,10 @@ Public Class frmCba_RepConcBanc
                 ' column order must stay fixed. A null column falls back to the value in its
                 ' Catch.
                 If darBan.Read Then
-                    Try : lblNomBco.Text = CType(darBan.GetString(1), String).Trim : Catch ex As Exception : lblNomBco.Text = "" : End Try
-                    Try : lblCtaBco.Text = CType(darBan.GetString(3), String).Trim : Catch ex As Exception : lblCtaBco.Text = "" : End Try
-                    Try : strCtaContab = CType(darBan.GetString(4), String).Trim : Catch ex As Exception : strCtaContab = "0" : End Try
-                    Try : strMon = CType(darBan.GetString(5), String).Trim : Catch ex As Exception : strMon = "0" : End Try
+                    Try : lblNomBco.Text = darBan.GetString(1).Trim : Catch ex As Exception : lblNomBco.Text = "" : End Try
+                    Try : lblCtaBco.Text = darBan.GetString(3).Trim : Catch ex As Exception : lblCtaBco.Text = "" : End Try
+                    Try : strCtaContab = darBan.GetString(4).Trim : Catch ex As Exception : strCtaContab = "0" : End Try
+                    Try : strMon = darBan.GetString(5).Trim : Catch ex As Exception : strMon = "0" : End Try
                     Select Case strMon
                         Case "0"
                             lblCta.Text = "Cta Pesos"
@@ -336,7 +336,7 @@ Public Class frmCba_RepConcBanc
                             PicLogoBanco.Image = Nothing
                             imgLogo.Dispose()
                         End If
-                        strBan = CType(darBan.GetString(7), String).Trim
+                        strBan = darBan.GetString(7).Trim
                         ' cmbBan is a DropDownList filled by Proceso_CargarLogos. A name that is
                         ' not among the listed .jpg files leaves no selection, the path then has
                         ' no file name, and the Catch shows no new logo.
@@ -352,9 +352,9 @@ Public Class frmCba_RepConcBanc
                     ' A second reader on cnnBDCba would fail, because a connection allows only one
                     ' open reader unless MARS is enabled.
                     Call Leer_SaldoEnBancos()
-                    Try : intBan = CInt(CType(darBan.GetString(10), String).Trim) : Catch ex As Exception : intBan = 0 : End Try
+                    Try : intBan = CInt(darBan.GetString(10).Trim) : Catch ex As Exception : intBan = 0 : End Try
                     Try
-                        strVecAud = CType(darBan.GetString(11), String).Trim
+                        strVecAud = darBan.GetString(11).Trim
                     Catch ex As Exception
                         ' A missing or empty vector becomes twelve "0" characters, so every month
                         ' counts as not reconciled and the screen refuses the account.
