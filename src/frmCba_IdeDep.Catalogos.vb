@@ -275,8 +275,8 @@ Partial Public Class frmCba_IdeDep
 
         Cursor.Current = Cursors.WaitCursor
 
-        Dim frmRepCba2 As New frmCba_ConCli
-        frmRepCba2.ShowDialog()
+        Dim frmConCli As New frmCba_ConCli
+        frmConCli.ShowDialog()
 
         ' Esta despues de la declaraciones del modulo clientes
         If modClaveCli = "" Then
