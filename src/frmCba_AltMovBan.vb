@@ -1384,6 +1384,7 @@ Public Class frmCba_AltMovBan
         cnnBDCba.ConnectionString = modstrcnnBDCba
         cnnBDCba.Open()
         bolPeriodoErr = False
+        Try
 
         intMax = intK
         Parametros_ProgressBar()
@@ -1406,10 +1407,16 @@ Public Class frmCba_AltMovBan
             Case 6
             Case 7
         End Select
-        FileClose(1)
-        PBar1.Visible = False
-        cnnBDCba.Close()
-        cnnBDCba.Dispose()
+        ' A line that cannot be read stops the import as a line from another month does.
+        Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString)
+            bolPeriodoErr = True
+        Finally
+            FileClose(1)
+            PBar1.Visible = False
+            cnnBDCba.Close()
+            cnnBDCba.Dispose()
+        End Try
 
         ' Exhibe_Cdx recomputes decTotDep and decTotChe, which the closing balance below uses.
         Exhibe_Cdx()

@@ -1216,8 +1216,8 @@ Partial Public Class frmCba_AltMovLib
 
                 Else
                     ' Rows whose policy type is "PA" or blank, and rows with no debit or credit,
-                    ' are not written. Any exception inside the loop drops that single row without
-                    ' a message.
+                    ' are not written. Any exception inside the loop drops that single row with a
+                    ' message.
                     If decDepL = 0 And decCheL = 0 Then
                     Else
                         decTotDepCnt = decTotDepCnt + decDepL
@@ -1228,6 +1228,7 @@ Partial Public Class frmCba_AltMovLib
                     End If
                 End If
             Catch ex As Exception
+                MessageBox.Show("No se transfirió la póliza " & strPolL & " Ref:" & strRefL & Chr(13) & ex.Message.ToString)
             End Try
 
         Next
@@ -1397,7 +1398,7 @@ Partial Public Class frmCba_AltMovLib
         If decCheL > 0 Then
             If Len(strRefL.Trim) > 0 Then
                 ' A reference longer than 10 characters makes StrDup throw. During transfer, the
-                ' loop's catch then drops that row.
+                ' loop's catch then drops that row with a message.
                 strRefL = StrDup(10 - Len(strRefL.Trim), "0") + strRefL.Trim
             Else
                 strRefL = ""

@@ -356,6 +356,10 @@ Partial Public Class frmCba_IdeDep
             Case 7
         End Select
 
+        ' A line that cannot be read stops the import as a line from another month does.
+        Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString)
+            bolPeriodoErr = True
         Finally
             Dim intNumCnx() As Integer = {1}
             FileClose(intNumCnx)

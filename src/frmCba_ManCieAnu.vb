@@ -265,9 +265,10 @@ Public Class frmCba_ManCieAnu
         pbar1.PerformStep()
         ' The files can only be copied after the detach above releases them. On success this
         ' switches modstrBDCba, modAno and modstrcnnBDCba to the new year, so every later step
-        ' works on the copy.
+        ' works on the copy. On failure the current year's database is attached again.
         Copiar_BaseDatos()
         If Not bolCierreAnual Then
+            Adjuntar_BD()
             Exit Sub
         End If
 
@@ -275,13 +276,22 @@ Public Class frmCba_ManCieAnu
         pbar1.PerformStep()
         Asignar_conexion()
         Adjuntar_BD()
+        ' If the new database cannot be attached, the previous year's is attached again and stays
+        ' the current one.
+        If Not bolCierreAnual Then
+            strConecBD = strConecBDant
+            Adjuntar_BD()
+            modstrBDCba = strBDAnt
+            modAno = Format(Val(strNuevoAno) - 1, "0000")
+            modstrcnnBDCba = strCnnBDant
+            Exit Sub
+        End If
 
         'Actualiza vector de años
         pbar1.PerformStep()
         ' strVectorAnos holds one four-character year per system; for modSistema = 3 this writes
-        ' characters 9 to 12. The next line always writes characters 5 to 8 as well.
+        ' characters 9 to 12.
         Mid(strVectorAnos, 4 * (modSistema - 1) + 1, 4) = strNuevoAno.ToString
-        Mid(strVectorAnos, 5, 4) = strNuevoAno.ToString
         modAno = strNuevoAno
         modVectorAnos = strVectorAnos
         Grabar_VectorAnos()
@@ -441,7 +451,7 @@ Public Class frmCba_ManCieAnu
     End Sub
 
     ''' <summary>
-    ''' A failed attach is reported but does not clear bolCierreAnual, so the process continues.
+    ''' A failed attach is reported and clears bolCierreAnual; a successful one leaves it as it was.
     ''' </summary>
     Private Sub Adjuntar_BD()
 
@@ -453,6 +463,7 @@ Public Class frmCba_ManCieAnu
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
             MessageBox.Show("Error al adjuntar la Base de Datos: " & Chr(13) & ex.Message.ToString, strSistema, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            bolCierreAnual = False
         Finally
             cmdDatos.Dispose()
         End Try
@@ -695,6 +706,9 @@ Public Class frmCba_ManCieAnu
         dapSal.SelectCommand = New SqlCommand(strSal, cnnBDSal)
         darSal = cmdSal.ExecuteReader()
 
+        ' An account with no December row starts the new year at 0.
+        decLib = 0
+        decBan = 0
         If darSal.HasRows Then
             If darSal.Read Then
 

@@ -1381,9 +1381,9 @@ Public Class frmCba_ManLibParConc
         For intI = 0 To davCnt.Count - 1
 
             PBar1.PerformStep()
-            ' Each ledger row has its own Try with an empty Catch, so a row that fails to convert
-            ' or insert is skipped and the loop goes on. The progress step above runs first, so
-            ' the bar still reaches the end.
+            ' Each ledger row has its own Try, so a row that fails to convert is skipped with a
+            ' message and the loop goes on. The progress step above runs first, so the bar still
+            ' reaches the end.
             Try
                 dr1 = dasCnt.Tables("tabCnt").Rows(intI)
                 Asigna_Campos()
@@ -1395,7 +1395,7 @@ Public Class frmCba_ManLibParConc
                     End If
                 End If
             Catch exc As Exception
-
+                MessageBox.Show("No se transfirió la póliza " & strPolL & " Ref:" & strRefL & Chr(13) & exc.Message.ToString)
             End Try
         Next
         PBar1.Visible = False
@@ -1572,7 +1572,7 @@ Public Class frmCba_ManLibParConc
     ''' <summary>
     ''' Cheque references are left-padded with zeros to 10 characters, e.g. "4512" becomes
     ''' "0000004512". Deposits and blank references end as "". A reference longer than 10 characters
-    ''' makes StrDup throw, and in the transfer loop that row is then skipped.
+    ''' makes StrDup throw, and in the transfer loop that row is then skipped with a message.
     ''' </summary>
     Private Sub Asignar_StrRefL()
 

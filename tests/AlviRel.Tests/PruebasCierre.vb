@@ -1,3 +1,5 @@
+Imports System.IO
+
 ''' <summary>
 ''' Cierre anual (frmCba_ManCieAnu) y, tras él, la lectura del IVA a favor del año anterior
 ''' (frmCba_IdeDep, botón 16).
@@ -28,6 +30,8 @@ Public Class PruebasCierre
     Public Sub Cierre_CreaElAnoNuevoLimpioYDejaElAnteriorIgual()
         Entorno.Iniciar()
         Entorno.Cba("UPDATE CbaSal SET CbaSal_Lib = @p0, CbaSal_Ban = @p1 WHERE CbaSal_Bco = '001' AND CbaSal_Mes = '12'", 210000D, 212500D)
+        ' El banco 002, que sigue al 001, no tiene renglón de diciembre
+        Entorno.Cba("DELETE FROM CbaSal WHERE CbaSal_Bco = '002' AND CbaSal_Mes = '12'")
         Dim strCnnAnt As String = modstrcnnBDCba
         Dim strAnterior As String = Contenido(strCnnAnt, "CbaBco", "CbaSal", "CbaLib", "CbaBan", "CbaRep", "CbaPrm")
 
@@ -44,6 +48,9 @@ Public Class PruebasCierre
         Assert.That(drBco("CbaBco_SalIniLib"), [Is].EqualTo(210000D))
         Assert.That(drBco("CbaBco_SalIniBan"), [Is].EqualTo(212500D))
         Assert.That(drBco("CbaBco_Aud"), [Is].EqualTo("000000000000"))
+        drBco = Entorno.Cba("SELECT * FROM CbaBco WHERE CbaBco_Bco = '002'").Rows(0)
+        Assert.That(drBco("CbaBco_SalIniLib"), [Is].EqualTo(0D))
+        Assert.That(drBco("CbaBco_SalIniBan"), [Is].EqualTo(0D))
         Assert.That(Entorno.Cba("SELECT CbaSal_Lib FROM CbaSal WHERE CbaSal_Bco = '001' AND CbaSal_Mes = '01'").Rows(0)(0), [Is].EqualTo(210000D))
         Assert.That(Entorno.Cba("SELECT * FROM CbaSal WHERE CbaSal_Mes > '01' AND (CbaSal_Lib <> 0 OR CbaSal_Ban <> 0)").Rows.Count, [Is].EqualTo(0))
         Assert.That(Entorno.Cba("SELECT * FROM CbaRep WHERE CbaRep_02 <> 0 OR CbaRep_03 <> 0").Rows.Count, [Is].EqualTo(0))
@@ -55,6 +62,30 @@ Public Class PruebasCierre
         Assert.That(Contenido(strCnnAnt, "CbaBco", "CbaSal", "CbaLib", "CbaBan", "CbaRep", "CbaPrm"), [Is].EqualTo(strAnterior))
         Dim strVector As String = CStr(Entorno.Escalar(modstrCnnBDSEG, "SELECT SegAnos_VectorAnos FROM SegAnos"))
         Assert.That(Mid(strVector, 17, 4), [Is].EqualTo("2009"))
+        Assert.That(Mid(strVector, 5, 4), [Is].EqualTo("0000"))
+    End Sub
+
+    <Test>
+    Public Sub Cierre_FallaTrasSepararLaBase_LaAnteriorQuedaAdjunta()
+        ' La copia falla: no está la bitácora del año
+        Entorno.Iniciar()
+        File.Delete(Entorno.CarpetaDatos & "/BDCba_000999_2008_Log.LDF")
+        Cerrar_Anio()
+        Assert.That(mCieAnu, [Is].EqualTo(0))
+        Assert.That(Entorno.Cba("SELECT * FROM CbaPrm").Rows.Count, [Is].EqualTo(1))
+
+        ' La base nueva no se puede adjuntar: ya hay otra con su nombre
+        Entorno.Iniciar()
+        Dim strOtra As String = Entorno.Unidad & "/Otra_Data.MDF"
+        File.Copy(Entorno.CarpetaDatos & "/BDSEG_000999_Data.MDF", strOtra, True)
+        Entorno.Consulta(modstrCnnBDSEG, "EXEC sp_attach_db @p0, @p1", "BDCba_000999_2009", strOtra)
+        Cerrar_Anio()
+        Assert.That(Respuestas.Mensajes, Has.Some.StartWith("Error al adjuntar").And.None.StartWith("Listo"))
+        Assert.That(mCieAnu, [Is].EqualTo(0))
+        Assert.That(modstrBDCba, [Is].EqualTo("BDCba_000999_2008"))
+        Assert.That(modAno, [Is].EqualTo("2008"))
+        Assert.That(Entorno.Cba("SELECT * FROM CbaPrm").Rows.Count, [Is].EqualTo(1))
+        Assert.That(Mid(CStr(Entorno.Escalar(modstrCnnBDSEG, "SELECT SegAnos_VectorAnos FROM SegAnos")), 17, 4), [Is].EqualTo("2008"))
     End Sub
 
     <Test>

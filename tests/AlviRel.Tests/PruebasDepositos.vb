@@ -177,6 +177,15 @@ Public Class PruebasDepositos
         Dim mov As DataTable = Entorno.Cba("SELECT * FROM CbaBan WHERE CbaBan_Bco = @p0", "003")
         Assert.That(mov.Rows.Count, [Is].EqualTo(1))
         Assert.That(CDec(mov.Rows(0)("CbaBan_Dep")), [Is].EqualTo(1000D))
+
+        ' Una fecha que no se puede convertir también la detiene
+        Entorno.EstadoDeCuenta("003032008", "1,5032008,DEPOSITO EN EFECTIVO,0,""1,000.00""",
+                       "2,2a032008,DEPOSITO EN EFECTIVO,0,""500.00""")
+        Respuestas.Mensajes.Clear()
+        Respuestas.Encolar(DialogResult.Yes)
+        Entorno.Boton(frm, "tbaPrincipal", 6)
+        Assert.That(Respuestas.Mensajes, Has.Some.Contains("2a").And.None.Contains("TRANSFERIDO"))
+        Assert.That(Entorno.Cba("SELECT * FROM CbaBan WHERE CbaBan_Bco = @p0", "003").Rows.Count, [Is].EqualTo(1))
         frm.Close()
     End Sub
 

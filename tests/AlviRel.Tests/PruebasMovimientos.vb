@@ -149,6 +149,18 @@ Public Class PruebasMovimientos
         Assert.That(String.Join("|", Respuestas.Mensajes), Does.Contain("Debe cambiarse de período").And.Not.Contain("TRANSFERIDO"))
         Assert.That(SaldoBanco("001", "03"), [Is].EqualTo(decSalBan))
         Assert.That(Entorno.Cba("SELECT * FROM CbaBan WHERE CbaBan_Des = @p0", "DEPOSITO DE ABRIL").Rows.Count, [Is].EqualTo(0))
+
+        ' Una fecha que no se puede convertir detiene la transferencia; la siguiente se puede hacer
+        Entorno.EstadoDeCuenta("001032008", "3a/03/2008,DEPOSITO EN EFECTIVO,""35,000.00"",,""231,500.00""")
+        Respuestas.Mensajes.Clear()
+        Respuestas.Encolar(DialogResult.Yes)
+        Entorno.Boton(frm, "tbaPrincipal", 8)
+        Assert.That(Respuestas.Mensajes, Has.Some.Contains("3a").And.None.Contains("TRANSFERIDO"))
+        Assert.That(SaldoBanco("001", "03"), [Is].EqualTo(decSalBan))
+        Entorno.EstadoDeCuenta("001032008", "03/03/2008,DEPOSITO EN EFECTIVO,""35,000.00"",,""231,500.00""")
+        Respuestas.Encolar(DialogResult.Yes)
+        Entorno.Boton(frm, "tbaPrincipal", 8)
+        Assert.That(Respuestas.Ultimo(), Does.Contain("TRANSFERIDO"))
         frm.Close()
     End Sub
 
@@ -205,8 +217,12 @@ Public Class PruebasMovimientos
         Entorno.Cba("UPDATE CbaSal SET CbaSal_Lib = @p0 WHERE CbaSal_Bco = @p1", 0D, "001")
         Dim frm As frmCba_AltMovLib = Entorno.AbrirBanco(Of frmCba_AltMovLib)("1")
         Assert.That(frm.lblMsgBD.Text, Does.Contain("Activada"))
+        ' Un cheque que no se puede transferir se avisa
+        Entorno.Consulta(modstrcnnBDCnt, "INSERT INTO CntDia (CntDia_Pol, CntDia_Tip, CntDia_Fec, CntDia_Mes, CntDia_Cta, CntDia_Des, CntDia_Ref, CntDia_Deb, CntDia_Hab) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8)",
+                         "E-0099", "EG", New Date(2008, 3, 20), 3, "1102 0001 0001", "Pago proveedor", "CH-000012345", 0D, 1500D)
         Respuestas.Encolar(DialogResult.Yes)
         Entorno.Boton(frm, "tbaPrincipal", 8)
+        Assert.That(Respuestas.Mensajes, Has.Some.Contains("CH-000012345"))
         Assert.That(Respuestas.Ultimo(), Does.Contain("TRANSFERIDO"))
 
         Dim tabLib As DataTable = Entorno.Cba("SELECT CbaLib_RefL, CbaLib_DepL, CbaLib_CheL, CbaLib_Tip FROM CbaLib WHERE CbaLib_Bco = @p0 AND CbaLib_MesL = @p1 AND CbaLib_TrfL = @p2 ORDER BY CbaLib_FecL", "001", "03", "1")
@@ -270,9 +286,13 @@ Public Class PruebasMovimientos
         frm.txtBco.Text = "001"
         Entorno.Tecla(frm, "txtBco_KeyDown", "txtBco", Keys.Enter)
         Dim strSalIni As String = frm.lblSalIni.Text
+        ' Un cheque de contabilidad que no se puede transferir se avisa
+        Entorno.Consulta(modstrcnnBDCnt, "INSERT INTO CntDia (CntDia_Pol, CntDia_Tip, CntDia_Fec, CntDia_Mes, CntDia_Cta, CntDia_Des, CntDia_Ref, CntDia_Deb, CntDia_Hab) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8)",
+                         "E-0099", "EG", New Date(2008, 3, 20), 3, "1102 0001 0001", "Pago proveedor", "CH-000012345", 0D, 1500D)
         Respuestas.Encolar(DialogResult.Yes)
         Entorno.Boton(frm, "tbaPrincipal", 8)
         Assert.That(frm.lblSalIni.Text, [Is].EqualTo(strSalIni).And.Not.EqualTo("0.00"))
+        Assert.That(Respuestas.Mensajes, Has.Some.Contains("CH-000012345"))
         frm.Close()
     End Sub
 
