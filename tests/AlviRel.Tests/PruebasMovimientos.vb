@@ -218,8 +218,7 @@ Public Class PruebasMovimientos
         Dim frm As frmCba_AltMovLib = Entorno.AbrirBanco(Of frmCba_AltMovLib)("1")
         Assert.That(frm.lblMsgBD.Text, Does.Contain("Activada"))
         ' Un cheque que no se puede transferir se avisa
-        Entorno.Consulta(modstrcnnBDCnt, "INSERT INTO CntDia (CntDia_Pol, CntDia_Tip, CntDia_Fec, CntDia_Mes, CntDia_Cta, CntDia_Des, CntDia_Ref, CntDia_Deb, CntDia_Hab) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8)",
-                         "E-0099", "EG", New Date(2008, 3, 20), 3, "1102 0001 0001", "Pago proveedor", "CH-000012345", 0D, 1500D)
+        ChequeConReferenciaLarga()
         Respuestas.Encolar(DialogResult.Yes)
         Entorno.Boton(frm, "tbaPrincipal", 8)
         Assert.That(Respuestas.Mensajes, Has.Some.Contains("CH-000012345"))
@@ -287,8 +286,7 @@ Public Class PruebasMovimientos
         Entorno.Tecla(frm, "txtBco_KeyDown", "txtBco", Keys.Enter)
         Dim strSalIni As String = frm.lblSalIni.Text
         ' Un cheque de contabilidad que no se puede transferir se avisa
-        Entorno.Consulta(modstrcnnBDCnt, "INSERT INTO CntDia (CntDia_Pol, CntDia_Tip, CntDia_Fec, CntDia_Mes, CntDia_Cta, CntDia_Des, CntDia_Ref, CntDia_Deb, CntDia_Hab) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8)",
-                         "E-0099", "EG", New Date(2008, 3, 20), 3, "1102 0001 0001", "Pago proveedor", "CH-000012345", 0D, 1500D)
+        ChequeConReferenciaLarga()
         Respuestas.Encolar(DialogResult.Yes)
         Entorno.Boton(frm, "tbaPrincipal", 8)
         Assert.That(frm.lblSalIni.Text, [Is].EqualTo(strSalIni).And.Not.EqualTo("0.00"))
@@ -408,6 +406,12 @@ Public Class PruebasMovimientos
     Private Shared Function SaldoLibros(ByVal strBco As String, ByVal strMes As String) As Decimal
         Return CDec(Entorno.Escalar(modstrcnnBDCba, "SELECT CbaSal_Lib FROM CbaSal WHERE CbaSal_Bco = @p0 AND CbaSal_Mes = @p1", strBco, strMes))
     End Function
+
+    ''' <summary>Un cheque de marzo en contabilidad, banco 001, con referencia de más de 10 caracteres.</summary>
+    Private Shared Sub ChequeConReferenciaLarga()
+        Entorno.Consulta(modstrcnnBDCnt, "INSERT INTO CntDia (CntDia_Pol, CntDia_Tip, CntDia_Fec, CntDia_Mes, CntDia_Cta, CntDia_Des, CntDia_Ref, CntDia_Deb, CntDia_Hab) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8)",
+                         "E-0099", "EG", New Date(2008, 3, 20), 3, "1102 0001 0001", "Pago proveedor", "CH-000012345", 0D, 1500D)
+    End Sub
 
 #End Region
 
